@@ -1,0 +1,116 @@
+Namespace Catapult
+Partial Public Class CarCost
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TextBox25 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox23 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox27 As System.Windows.Forms.TextBox
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents TextBox32 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox35 As System.Windows.Forms.TextBox
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents TextBox43 As System.Windows.Forms.TextBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents TextBox33 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox52 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox50 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox55 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox58 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox61 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox63 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox68 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox71 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox73 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox74 As System.Windows.Forms.TextBox
+
+    Private GARRALIN001 As Class_GARRALIN001.Class_GARRALIN001
+
+    Private Sub InvestmentWork()
+        'calculate Investment amount
+        Dim t0, t1, t2, rate, taxbase, taxadd, rFlt As Double
+        Dim x, fullMos, halfMos As Short
+        Dim longt, longx As Short
+        'put check for no investment
+        If CheckBox1.Checked = False Then Exit Sub
+
+        fullMos = Val(TextBox23.Text)
+        ' This is the period in whole years. CInt rounds halves to even, so 18 months gives 2 and
+        ' 30 months also gives 2.
+        halfMos = CInt((Val(TextBox23.Text)) / 12)
+
+        t0 = 0
+        taxbase = Val(TextBox25.Text) - Val(TextBox35.Text)
+        taxadd = 0
+        rate = 0.01
+        t1 = 0
+        rFlt = Val(TextBox32.Text) - Val(TextBox27.Text)
+
+        ' The captions must match "Amount you keep" exactly; any other caption counts as not kept.
+        If Label35.Text = "Amount you keep" Then
+            t0 = Val(TextBox43.Text)
+            If Label25.Text = "Amount you keep" Then
+                t0 = Val(TextBox43.Text) + (-1 * Val(TextBox33.Text))
+            End If
+        Else
+            If Label25.Text = "Amount you keep" Then
+                t0 = Val(TextBox43.Text) - Val(TextBox33.Text)
+            Else
+                t0 = 0
+            End If
+        End If
+        TextBox76.Text = GARRALIN001.DecimalToMoney(t0)
+        taxadd = t0
+
+        'add total monthly additional costs
+        taxbase = taxbase + (Val(TextBox50.Text) - Val(TextBox63.Text)) / fullMos 'insurance
+        ' A zero period makes these divisions give Infinity or NaN, not an error.
+        taxbase = taxbase + (Val(TextBox52.Text) - Val(TextBox61.Text)) / fullMos 'maint MOT New
+        taxbase = taxbase + (Val(TextBox55.Text) - Val(TextBox58.Text)) / fullMos 'maint serv fix New
+        taxbase = taxbase + (Val(TextBox73.Text) - Val(TextBox74.Text)) / fullMos 'maint fees New
+        Label66.Text = "Monthly addition for " + fullMos.ToString + " months"
+        TextBox77.Text = GARRALIN001.DecimalToMoney(taxbase)
+
+        'add monthly amount with interest each month
+        longt = 1
+        longx = fullMos
+        Dim i As Short
+
+        For i = longt To longx
+            ' Interest is applied to last month's balance before this month's addition, so an
+            ' addition earns nothing in its own month. For example, 1000 and 100 a month give 1110
+            ' after month 1.
+            taxadd = (taxadd * (1 + rate)) + taxbase
+        Next i
+        t1 = taxadd
+        Label68.Text = "Amount you'll have after " + CStr(fullMos) + " months"
+        TextBox78.Text = GARRALIN001.DecimalToMoney(t1)
+
+        ' These are the months left from the end of the period to age 65. For example, age 30 with
+        ' 36 months gives (65-30-3)*12 = 384. Values past the Short range throw on assignment.
+        x = ((65 - Val(TextBox60.Text) - halfMos) * 12)
+        If x <= 0 Then
+            Label69.Text = "Amount you'll have at age " + (Val(TextBox60.Text) + halfMos).ToString
+            TextBox79.Text = TextBox78.Text
+        Else
+            longt = 1
+            longx = x
+
+            For i = longt To longx
+                ' After the period no more additions are made, so the balance only compounds.
+                taxadd = taxadd * (1 + rate)
+            Next i
+            'this would be for retirement
+            Label69.Text = "Amount you'll have at age 65"
+            TextBox79.Text = GARRALIN001.DecimalToMoney(taxadd)
+        End If
+        'total purchase price
+        Label70.Text = "True cost to drive the " + TextBox71.Text
+
+        ' taxadd holds the age-65 value when x > 0, otherwise the value at the end of the period.
+        t2 = taxadd + Val(TextBox68.Text)
+        TextBox80.Text = GARRALIN001.DecimalToMoney(t2)
+
+    End Sub
+
+End Class
+End Namespace
