@@ -144,7 +144,7 @@ badchar:
 	''' Requires "@" at position 3 or later and a "." at or after it. A failure shows a message box.
 	''' </summary>
 	Public Function EMailValidates(ByVal sInstr As Object) As Boolean
-		Dim atpos As Long
+		Dim atpos As Integer
 		Dim dotpos As Long
 		EMailValidates = False
 		atpos = InStr(sInstr, "@")
