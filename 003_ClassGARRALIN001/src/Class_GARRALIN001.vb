@@ -287,7 +287,7 @@ badchar:
 		' length and ".00" is added.
 		nIndex = Len(sInstring) - InStr(sInstring, ".")
 		
-		If nIndex = 1 Then
+		If nIndex = 1 And InStr(sInstring, ".") > 0 Then
 			sInstring = sInstring & "0"
 		End If
 		
@@ -317,7 +317,7 @@ badchar:
 		sInstring = LTrim(Str(dHold))
 		nIndex = Len(sInstring) - InStr(sInstring, ".")
 		
-		If nIndex = 1 Then
+		If nIndex = 1 And InStr(sInstring, ".") > 0 Then
 			sInstring = sInstring & "0"
 		End If
 		
@@ -371,7 +371,7 @@ badchar:
 		' Math.Round on a Decimal sends a half to even, so 2.345 becomes 2.34 and 2.355 becomes
 		' 2.36.
 		dHold = Math.Round(dHold, 2)
-		sInString = LTrim(Str(dHold))
+		sInString = LTrim(Str(Math.Abs(dHold)))
 		nIndex = InStr(sInString, ".")
 		If nIndex > 0 Then sMoney = sMoney & Mid(sInString, nIndex, Len(sInString) - nIndex + 1)
 		nLocal = Len(sInString) - Len(sMoney)
@@ -959,15 +959,15 @@ ContinueOnOutput:
 		If (JulianIn > 365) Then
 			JulianIn = JulianIn - 365
 			YYYY = YYYY + 1
+		ElseIf JulianIn = 365 And ((YYYY / 4) - Int(YYYY / 4)) = 0 Then
+			' Only December 31 of a leap year lands here, one day short.
+			JulianIn = 366
 		End If
 		If ((YYYY / 4) - Int(YYYY / 4)) = 0 Then
 			For CURMON = 3 To 12
 				JulianMonth(CURMON) = JulianMonth(CURMON) + 1
 			Next CURMON
 			LEAPYR = True
-		End If
-		If LEAPYR Then
-			If JulianIn = 365 Then JulianIn = 366
 		End If
 		MMDD = 13
 		For CURMON = 1 To 12
