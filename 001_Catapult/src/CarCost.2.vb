@@ -3,7 +3,18 @@ Partial Public Class CarCost
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub SaveThisConfigurationToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    ' The configuration file name, "\" & name & ".cfg", joined to Application.StartupPath.
+    Private CFGname As String
+    ' The parser's pending keyword: set while a value's closing tag has not been read yet.
+    Private a As String
+    Private bNewCfg As Boolean = True
+
+    Private ReadOnly Property sThisConfiguration() As String
+        Get
+            Return Application.StartupPath & CFGname
+        End Get
+    End Property
+    Private Sub SaveThisConfigurationToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SaveThisConfigurationToolStripMenuItem.Click
         ' Application.StartupPath has no trailing separator, so the name keeps its leading
         ' backslash. A TextBox71 of "Civic" gives "\Civic.cfg".
         If CFGname = "" Or CFGname = vbNullString Then CFGname = "\CarCost.cfg" 'default name       
@@ -259,7 +270,7 @@ TheFinalPart:
 
     End Sub
 
-    Private Sub OpenAConfigurationToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub OpenAConfigurationToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenAConfigurationToolStripMenuItem.Click
         ' Opening goes through Button3's click handler, so both routes behave the same.
         Button3.PerformClick()
 
@@ -306,19 +317,19 @@ TheFinalPart:
         End If
     End Sub
 
-    Private Sub ToolStripButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         SaveThisConfigurationToolStripMenuItem.PerformClick()
     End Sub
 
-    Private Sub ToolStripButton2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         Button3.PerformClick()
     End Sub
 
-    Private Sub ToolStripButton3_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
         Button2.PerformClick()
     End Sub
 
-    Private Sub ToolStripButton5_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton5_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         Button1.PerformClick()
     End Sub
 

@@ -4,6 +4,8 @@ Namespace Catapult
 Partial Public Class CarCost
     Inherits System.Windows.Forms.Form
 
+    Private sUseBrowser As String = "c:\program files\internet explorer\iexplore.exe"
+
     Private Sub UsageInstructionsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UsageInstructionsToolStripMenuItem.Click
         ' The quotes keep paths with spaces as single arguments.
         Shell(Chr(34) & Me.sUseBrowser & Chr(34) & " " & Chr(34) & Application.StartupPath & "\Docset\CarCost.html" & Chr(34), AppWinStyle.MaximizedFocus)
@@ -49,7 +51,7 @@ Partial Public Class CarCost
         OpenFileDialog1.CheckFileExists = True
         Try
             OpenFileDialog1.ShowDialog()
-            CFGname = OpenFileDialog1.FileName
+            CFGname = Replace(OpenFileDialog1.FileName, "/", "\")
         Catch ex As Exception
             Return
         End Try
@@ -189,7 +191,7 @@ Partial Public Class CarCost
         TextBox73.Text = GARRALIN001.DecimalToMoney(Val(TextBox73.Text))
         TextBox74.Text = GARRALIN001.DecimalToMoney(Val(TextBox74.Text))
     End Sub
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
         Dim nSimple As Short
         nSimple = 0
@@ -311,7 +313,7 @@ Partial Public Class CarCost
         TextBox68.Text = CInt(Val(TextBox45.Text) + Val(TextBox46.Text) + Val(TextBox47.Text) + Val(TextBox48.Text) + Val(TextBox50.Text) + Val(TextBox52.Text) + Val(TextBox55.Text) + Val(TextBox54.Text) + Val(TextBox73.Text)).ToString
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
 
         If CheckBox1.Checked = True Then
             TextBox60.Visible = True : GroupBox5.Visible = True : Label64.Visible = True

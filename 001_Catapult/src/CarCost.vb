@@ -39,12 +39,14 @@ Partial Public Class CarCost
     Friend WithEvents OnlineInformationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Label71 As System.Windows.Forms.Label
     Friend WithEvents Label72 As System.Windows.Forms.Label
+    ' True when the start runs this screen as the program: Exit then ends it.
+    Friend bEndIt As Boolean
 
     ''' <summary>
     ''' Sets up the form before first display: centers it, titles the six model-year columns, fills
     ''' defaults, then loads any saved configuration.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         GARRALIN001 = New Class_GARRALIN001.Class_GARRALIN001
         ' "/" yields a Double that is rounded into the Integer Top, e.g. a 1040-pixel working area
         ' and a 600-pixel form give 220.
@@ -75,7 +77,7 @@ Partial Public Class CarCost
     ''' <summary>
     ''' Offers to save only when TextBox71 holds text, then hides the form.
     ''' </summary>
-    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
         Dim iResponse As Short
         If TextBox71.Text <> "" And TextBox71.Text <> Nothing Then
             iResponse = MsgBox("Save this configuration?", MsgBoxStyle.YesNo, Me.Text)
@@ -93,7 +95,7 @@ Partial Public Class CarCost
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Routes through the menu item so the save prompt is shared by both exits.
         ExitToolStripMenuItem.PerformClick()
     End Sub
