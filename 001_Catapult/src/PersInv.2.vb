@@ -33,7 +33,7 @@ Partial Public Class PersInv
     Friend WithEvents CopyPicturesToSharePathToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CopyPicturesToBackupPaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
-    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
         ' The flag chooses which delay the shared text box sets. CInt throws on text that is not a
         ' number.
         If bMultiPurposeFlag = True Then
@@ -50,7 +50,7 @@ Partial Public Class PersInv
         WriteData()
     End Sub
 
-    Private Sub ConfigurationTouseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ConfigurationTouseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConfigurationTouseToolStripMenuItem.Click
         GroupBox3.Left = GroupBox1.Left
         GroupBox3.Top = GroupBox1.Top
         GroupBox3.Visible = True
@@ -64,7 +64,7 @@ Partial Public Class PersInv
         End If
     End Sub
 
-    Private Sub RadioButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton1.Click
         ' The pair is kept mutually exclusive here. The flag changes only when the clicked button
         ' ends up checked, and the choice is then saved.
         If RadioButton1.Checked = True Then RadioButton2.Checked = False Else RadioButton2.Checked = True
@@ -73,7 +73,7 @@ Partial Public Class PersInv
         GroupBox3.Visible = False
     End Sub
 
-    Private Sub RadioButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RadioButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RadioButton2.Click
         If RadioButton2.Checked = True Then RadioButton1.Checked = False Else RadioButton1.Checked = True
         If RadioButton2.Checked = True Then bUseSharedCfg = True
 
@@ -81,7 +81,7 @@ Partial Public Class PersInv
         GroupBox3.Visible = False
     End Sub
 
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         Dim sBat As String = ""
         Try
             ' A missing file raises an error here, which is ignored.
@@ -106,15 +106,15 @@ Partial Public Class PersInv
         Shell("c:\catapult.bat", AppWinStyle.MinimizedFocus)
     End Sub
 
-    Private Sub UsageInstructionsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub UsageInstructionsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UsageInstructionsToolStripMenuItem.Click
         Shell(Chr(34) & "c:\program files\internet explorer\iexplore.exe " & Chr(34) & Application.StartupPath & "\Docset\PersonalInventory.html", AppWinStyle.MaximizedFocus)
     End Sub
 
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         TextBox7.Text = ""
     End Sub
 
-    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         bKeepIt = True
         Dim sImagePath As String = ""
         If TextBox6.Text <> "" And TextBox6.Text <> Nothing Then
@@ -138,7 +138,7 @@ Partial Public Class PersInv
         bKeepIt = False
     End Sub
 
-    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
         bKeepIt = True
         Dim sImagePath As String = ""
         If TextBox4.Text <> "" And TextBox4.Text <> Nothing Then
@@ -159,7 +159,7 @@ Partial Public Class PersInv
         bKeepIt = False
     End Sub
 
-    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
         Dim Item As String = ListBox1.Text
         GroupBox1.Visible = False
         ' Both pictures are cleared first, so a failed or empty path leaves that picture blank.
@@ -205,7 +205,7 @@ Partial Public Class PersInv
         ResetStartTimer2()
     End Sub
 
-    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
         ' Toggles between a small slot right of GroupBox1 and a large view over both group boxes.
         ' The test assumes GroupBox2 lies left of GroupBox1.
         If PictureBox1.Left > GroupBox1.Left Then
@@ -225,7 +225,7 @@ Partial Public Class PersInv
         End If
     End Sub
 
-    Private Sub Picturebox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Picturebox2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Picturebox2.Click
         If PictureBox2.Left > GroupBox1.Left Then
             PictureBox2.Left = GroupBox2.Left
             PictureBox2.Width = GroupBox1.Width + (GroupBox1.Left - GroupBox2.Left - GroupBox2.Width) + GroupBox2.Width
@@ -239,18 +239,18 @@ Partial Public Class PersInv
         End If
     End Sub
 
-    Private Sub CopyPicturehereToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CopyPicturehereToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyPicturehereToolStripMenuItem.Click
         ' Each copy option flips and is saved at once by WriteData.
         If CopyPicturehereToolStripMenuItem.Checked = True Then CopyPicturehereToolStripMenuItem.Checked = False Else CopyPicturehereToolStripMenuItem.Checked = True
         WriteData()
     End Sub
 
-    Private Sub CopyPicturesToSharePathToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CopyPicturesToSharePathToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyPicturesToSharePathToolStripMenuItem.Click
         If CopyPicturesToSharePathToolStripMenuItem.Checked = True Then CopyPicturesToSharePathToolStripMenuItem.Checked = False Else CopyPicturesToSharePathToolStripMenuItem.Checked = True
         WriteData()
     End Sub
 
-    Private Sub CopyPicturesToBackupPaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CopyPicturesToBackupPaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyPicturesToBackupPaToolStripMenuItem.Click
         If CopyPicturesToBackupPaToolStripMenuItem.Checked = True Then CopyPicturesToBackupPaToolStripMenuItem.Checked = False Else CopyPicturesToBackupPaToolStripMenuItem.Checked = True
         WriteData()
     End Sub
@@ -278,7 +278,7 @@ Partial Public Class PersInv
                     FileCopy(TextBox4.Text, Application.StartupPath & "\InsPics\" & sFilename)
                     ' The box is pointed at the local copy only after the copy succeeds. In the
                     ' branch below it is set before Save runs.
-                    TextBox4.Text = Application.StartupPath & "\InsPics\" & sFilename
+                    TextBox4.Text = Application.StartupPath & "/InsPics/" & sFilename
                 Catch
                     ' Error 55 is passed over without a message. Any other error is reported.
                     If Err.Number = 55 Then
@@ -288,7 +288,7 @@ Partial Public Class PersInv
                 End Try
             Else
                 Try
-                    TextBox4.Text = Trim(Application.StartupPath & "\InsPics\" & sFilename)
+                    TextBox4.Text = Trim(Application.StartupPath & "/InsPics/" & sFilename)
                     PictureBox1.Image.Save(TextBox4.Text)
                 Catch
                     If Err.Number = 5 Then
@@ -307,7 +307,7 @@ Partial Public Class PersInv
                 If sExt = ".gif" Then
                     FileCopy(TextBox4.Text, s2 & "InsPics\" & sFilename)
                 Else
-                    PictureBox1.Image.Save(s2 & "InsPics\" & sFilename)
+                    PictureBox1.Image.Save(s2 & "InsPics/" & sFilename)
                 End If
             Catch
                 MsgBox("I could not save this picture to backup for you as " & vbCrLf & s2 & "\InsPics\" & sFilename & vbCrLf & "Error " & Err.Number.ToString & ": " & Err.Description, MsgBoxStyle.Critical, Me.Text & " -- Critical error 1597")
@@ -320,7 +320,7 @@ Partial Public Class PersInv
                 If sExt = ".gif" Then
                     FileCopy(TextBox4.Text, s2 & "InsPics\" & sFilename)
                 Else
-                    PictureBox1.Image.Save(s2 & "InsPics\" & sFilename)
+                    PictureBox1.Image.Save(s2 & "InsPics/" & sFilename)
                 End If
             Catch
                 MsgBox("I could not save this picture to backup for you as " & vbCrLf & s2 & "\InsPics\" & sFilename & vbCrLf & "Error " & Err.Number.ToString & ": " & Err.Description, MsgBoxStyle.Critical, Me.Text & " -- Critical error 1603")
@@ -349,7 +349,7 @@ Partial Public Class PersInv
             If sExt = ".gif" Then
                 Try
                     FileCopy(TextBox6.Text, Application.StartupPath & "\InsPics\" & sFilename)
-                    TextBox6.Text = Application.StartupPath & "\InsPics\" & sFilename
+                    TextBox6.Text = Application.StartupPath & "/InsPics/" & sFilename
                 Catch
                     If Err.Number = 55 Then
                     Else
@@ -357,7 +357,7 @@ Partial Public Class PersInv
                     End If
                 End Try
             Else
-                TextBox6.Text = Trim(Application.StartupPath & "\InsPics\" & sFilename)
+                TextBox6.Text = Trim(Application.StartupPath & "/InsPics/" & sFilename)
                 PictureBox2.Image.Save(TextBox6.Text)
             End If
         Catch
@@ -373,7 +373,7 @@ Partial Public Class PersInv
                 If sExt = ".gif" Then
                     FileCopy(TextBox6.Text, s2 & "InsPics\" & sFilename)
                 Else
-                    PictureBox2.Image.Save(s2 & "InsPics\" & sFilename)
+                    PictureBox2.Image.Save(s2 & "InsPics/" & sFilename)
                 End If
             Catch
                 MsgBox("I could not save this picture to backup for you as " & vbCrLf & s2 & "\InsPics\" & sFilename & vbCrLf & "Error " & Err.Number.ToString & ": " & Err.Description, MsgBoxStyle.Critical, Me.Text & " -- Critical error 1637")
@@ -386,7 +386,7 @@ Partial Public Class PersInv
                 If sExt = ".gif" Then
                     FileCopy(TextBox6.Text, s2 & "InsPics\" & sFilename)
                 Else
-                    PictureBox2.Image.Save(s2 & "InsPics\" & sFilename)
+                    PictureBox2.Image.Save(s2 & "InsPics/" & sFilename)
                 End If
             Catch
                 MsgBox("I could not save this picture to backup for you as " & vbCrLf & s2 & "\InsPics\" & sFilename & vbCrLf & "Error " & Err.Number.ToString & ": " & Err.Description, MsgBoxStyle.Critical, Me.Text & " -- Critical error 1647")
@@ -408,14 +408,15 @@ Partial Public Class PersInv
     End Function
 
     ''' <summary>
-    ''' Returns the text after the last backslash, e.g. "D:\Inv\a.png" gives "a.png". With no
+    ''' Returns the text after the last backslash or "/", e.g. "D:\Inv\a.png" gives "a.png". With no
     ''' backslash, j stays 0 and the whole input comes back.
     ''' </summary>
     Private Function ParseOutFileName(ByVal sInput As String)
         Dim i As Long = 1
         Dim j As Long
+        sInput = Replace(sInput, "/", "\") ' a Mono path names its folders with "/"
         Do
-            i = InStr(i, sInput, "\")
+            i = InStr(CInt(i), sInput, "\")
             If i <= 0 Then Exit Do
             j = i
             i += 1

@@ -3,7 +3,7 @@ Partial Public Class PersInv
     Inherits System.Windows.Forms.Form
     ' Bulk routines for PersInv
 
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         ' perform db updates for change and delete entries
 
         Dim n As Integer
@@ -194,7 +194,7 @@ SkipAll:
     ''' <summary>
     ''' Only the modes and edit controls are reset; the field values stay on screen.
     ''' </summary>
-    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         ' cancel adds, changes, deletes; leave display as is for review 
 
 
@@ -214,7 +214,7 @@ SkipAll:
 
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         ' 'close' button from displayless entry is clicked
 
         ZapDisplayForm()
@@ -227,14 +227,14 @@ SkipAll:
 
     End Sub
 
-    Private Sub TextBox7_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox7_GotFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox7.GotFocus
         DateTimePicker1.Text = TextBox7.Text
         DateTimePicker1.Visible = True
         TextBox7.Visible = False
         DateTimePicker1.Focus()
     End Sub
 
-    Private Sub DateTimePicker1_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DateTimePicker1_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DateTimePicker1.LostFocus
         ' The date is stored as the picker's own display text, so whatever was typed earlier is
         ' replaced by the picker's format.
         TextBox7.Text = DateTimePicker1.Text
@@ -245,7 +245,7 @@ SkipAll:
         CheckBox1.Focus()
     End Sub
 
-    Private Sub ListBox1_DoubleClick1(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ListBox1_DoubleClick1(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListBox1.DoubleClick
         ListBox1Hit()
     End Sub
 
@@ -334,7 +334,7 @@ SkipAll:
 
     End Sub
 
-    Private Sub ChangeEnabledToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ChangeEnabledToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChangeEnabledToolStripMenuItem.Click
         ' We are in CHANGE mode
         GroupBox1.Text = " CHANGE MODE OPERATION "
         GroupBox1.BackColor = Color.Yellow
@@ -362,7 +362,7 @@ SkipAll:
             ListBox1Hit()
         End If
     End Sub
-    Private Sub DelEnabledToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DelEnabledToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DelEnabledToolStripMenuItem.Click
         ' We are in DELETE MODE
         GroupBox1.Text = " DELETE MODE OPERATION "
         GroupBox1.BackColor = Color.Yellow
@@ -396,20 +396,20 @@ SkipAll:
         Label20.Visible = True
     End Sub
 
-    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         ' from parent form; manipulate my menu
         AddToolStripMenuItem.PerformClick()
     End Sub
 
-    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         ChangeEnabledToolStripMenuItem.PerformClick()
     End Sub
 
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
         DelEnabledToolStripMenuItem.PerformClick()
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' Gimme one
         ' okay, what is in the textbox1?
         Dim myInt, n, i, nCh, nSearch As Integer
@@ -438,8 +438,8 @@ SkipAll:
                 If nCh > 0 Then ' YES
                     ' got it
                     nSearch = n ' this starts the ongoing pointer emulation
-                    ' Button8 resumes its scan from nEvada.
-                    nEvada = n
+                    ' Button8 resumes its scan from nEvada, the list row after this one.
+                    nEvada = myInt + 1
                     TextBox10.Text = sIDPdata(0, n)
                     TextBox9.Text = sIDPdata(1, n)
                     TextBox8.Text = sIDPdata(2, n)
@@ -485,11 +485,11 @@ SkipAll:
 
     End Sub
 
-    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
         Button3.PerformClick()
     End Sub
 
-    Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
         ' With no file chosen, the name defaults to sMainUserID followed by sDataFileExt.
         If (sReadFileNameExt = "") Or (sReadFileNameExt = Nothing) Then
             sReadFileNameExt = sMainUserID & sDataFileExt
@@ -497,25 +497,25 @@ SkipAll:
         WriteData()
     End Sub
 
-    Private Sub OpenDataToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OpenDataToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenDataToolStripMenuItem.Click
         If (sReadFileNameExt = "") Or (sReadFileNameExt = Nothing) Then
             sReadFileNameExt = sMainUserID & sDataFileExt
         End If
         ReadData()
     End Sub
 
-    Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
         Button3.PerformClick()
     End Sub
 
-    Private Sub SaveDataToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SaveDataToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveDataToolStripMenuItem.Click
         If (sReadFileNameExt = "") Or (sReadFileNameExt = Nothing) Then
             sReadFileNameExt = sMainUserID & sDataFileExt
         End If
         WriteData()
     End Sub
 
-    Private Sub SaveDataAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SaveDataAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveDataAsToolStripMenuItem.Click
         ' save as button on menu is clicked
         ' pop up select browser 
         Dim myselectbrowse As New SelectBrowser
@@ -534,7 +534,7 @@ SkipAll:
 Cancelled:
     End Sub
 
-    Private Sub SharePathoptionalToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SharePathoptionalToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SharePathoptionalToolStripMenuItem.Click
         Dim myselectbrowse As New SelectBrowser
         myselectbrowse.Icon = Me.Icon
         myselectbrowse.Text = ".cfg as Share filepath"
@@ -587,7 +587,7 @@ Cancelled:
 Cancelled:
     End Sub
 
-    Private Sub BackupPathOptionalToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BackupPathOptionalToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BackupPathOptionalToolStripMenuItem.Click
         Dim myselectbrowse As New SelectBrowser
         myselectbrowse.Icon = Me.Icon
         myselectbrowse.Text = ".cfg backup filepath"
@@ -664,7 +664,7 @@ Cancelled:
     End Property
 
 
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         ' Find Another
         Dim myInt, n, nInt, i, nCh As Integer
 
@@ -762,7 +762,7 @@ GotNext:
         Return -1
     End Function
 
-    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged
         ' Both branches hide the same controls, since any shown item may not pass the new filter;
         ' DisplayLines then rebuilds the list.
         If CheckBox2.Checked Then
@@ -782,7 +782,7 @@ GotNext:
         DisplayLines()
     End Sub
 
-    Private Sub MaxItemDisplayTimeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MaxItemDisplayTimeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MaxItemDisplayTimeToolStripMenuItem.Click
         ' on short screen apps (PersInv items or pictures) this ititem is a resource safeguard
         ' to keep objects from hanging on too long -- light them for th amount of time specified here.
 
@@ -806,7 +806,7 @@ GotNext:
 
     End Sub
 
-    Private Sub MaxPageDisplayTimeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MaxPageDisplayTimeToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MaxPageDisplayTimeToolStripMenuItem.Click
         ' on short screen apps (PersInv items or pictures) this ititem is a resource safeguard
         ' to keep objects from hanging on too long -- the maximum # of seconds to display our object(s) before
         ' timing out and re-displaying the PersInv page.
