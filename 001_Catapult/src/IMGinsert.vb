@@ -361,7 +361,7 @@ Public Class IMGinsert
         Dim nPosHold, nPos As Long
         nPos = 1
         Do
-            nPos = InStr(nPos, sInput, "\")
+            nPos = InStr(CInt(nPos), sInput, "\")
             If nPos <= 0 Then
                 Exit Do
             Else
@@ -445,6 +445,7 @@ Public Class IMGinsert
 
         ' Add the file name.ext on the end for initial display
         TextBox8.Text &= sImageFileName
+        TextBox4.Text &= sImageFileName
 
         If sFTPServer <> "" And sFTPServer <> vbNullString Then
             Button52.Enabled = True
@@ -648,7 +649,7 @@ Public Class IMGinsert
             ' The image goes with the ASCII flag off.
             bAscii_Flag = False
 
-            bFlag = oSFTP.PutFile(sLocalFilePath, sRemoteFilePath, bAscii_Flag)
+            bFlag = oSFTP.PutFile(sLocalFilePath, sRemoteFilePath, Not bAscii_Flag)
 
             If bFlag = False Then
                 MsgBox("File upload failed using the current FTP configuration", MsgBoxStyle.Critical, Me.Text & "--CRITICAL FTP ERROR!")
