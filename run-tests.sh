@@ -5,6 +5,10 @@ cd "$(dirname "$0")"
 dotnet build Catapult.slnx
 export MONO_IOMAP=all PATH="$PWD/stubs/bin:$PATH"
 runner=~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe
-for t in tests/*/bin/Debug/net48/*Tests.dll; do
-  [ -f "$t" ] && xvfb-run -a mono "$runner" "$t" -parallel none
+run() { xvfb-run -a mono "$runner" "$@" -parallel none; }
+run tests/LibTests/bin/Debug/net48/LibTests.dll
+run tests/LauncherTests/bin/Debug/net48/LauncherTests.dll
+# Mono's WinForms takes windows on one thread a process: each test class of the App runs in a process of its own.
+for c in CarCostTests PersInvTests ImageDialogTests LibraryClassTests; do
+  run tests/AppTests/bin/Debug/net48/AppTests.dll -class $c
 done
