@@ -104,15 +104,21 @@ namespace LauncherTests
 
         static string ReadWhenWritten(string file)
         {
-            for (int i = 0; i < 50 && !File.Exists(file); i++) Thread.Sleep(100);
+            for (int i = 0; i < 50 && !(File.Exists(file) && File.ReadAllText(file).EndsWith("\n")); i++) Thread.Sleep(100);
             return File.ReadAllText(file).Trim();
         }
 
         static void AssertKilled(string test)
         {
             string stat = "/proc/" + ReadWhenWritten(Path.Combine(test, "cmd.pid")) + "/stat";
-            for (int i = 0; i < 20 && File.Exists(stat) && !File.ReadAllText(stat).Contains(") Z"); i++) Thread.Sleep(100);
-            Assert.True(!File.Exists(stat) || File.ReadAllText(stat).Contains(") Z"), "the console was not killed");
+            for (int i = 0; i < 20 && Alive(stat); i++) Thread.Sleep(100);
+            Assert.False(Alive(stat), "the console was not killed");
+        }
+
+        static bool Alive(string stat)
+        {
+            try { return !File.ReadAllText(stat).Contains(") Z"); }
+            catch (IOException) { return false; }
         }
 
         [Theory]
