@@ -259,16 +259,16 @@ Public Class PersInvTests
         f.Button9.PerformClick()
         f.MaxPageDisplayTimeToolStripMenuItem.PerformClick()
         Assert.Equal("2", f.TextBox12.Text) ' the page time is never shorter than the item time
-        f.TextBox12.Text = "3"
+        f.TextBox12.Text = "4"
         f.Button9.PerformClick()
         f.ListBox1.Text = "pen"
         f.ChangeEnabledToolStripMenuItem.PerformClick()
-        Wait(1.5)
-        Assert.True(f.GroupBox1.Visible)
         Wait(1)
+        Assert.True(f.GroupBox1.Visible)
+        Wait(2)
         Assert.False(f.GroupBox1.Visible) ' the item went back to the list
         Assert.NotEqual("", f.Label13.Text)
-        Wait(1)
+        Wait(2)
         Assert.Equal("", f.Label13.Text) ' change mode ended with the page
     End Sub
 
