@@ -89,8 +89,10 @@ Public Class IMGinsert
         ' output: none
         '---------------------------------------------
         Set(ByVal Value As String)
-            ' The folder is trimmed, because it is later used as a prefix in comparisons.
-            sMyImageFolder = Trim(Value)
+            ' The folder is trimmed, in the "\" form of the picked paths and ends in "\", because it is
+            ' later used as a prefix in comparisons and put before file names.
+            sMyImageFolder = Trim(Replace(Value, "/", "\"))
+            If sMyImageFolder <> "" And Strings.Right(sMyImageFolder, 1) <> "\" Then sMyImageFolder &= "\"
         End Set
     End Property
 
@@ -297,8 +299,8 @@ Public Class IMGinsert
         ' The remote-server option counts only while it is shown. It is hidden when no remote
         ' folder is known.
         If RadioButton4.Visible = True And RadioButton4.Checked = True Then
-            ' Uses the remote folder from TextBox4 with the current file name.
-            sHTMLImgTag &= TextBox4.Text & TextBox8.Text & """"
+            ' TextBox4 holds the remote folder with the file name, as the pick and rotate handlers set it.
+            sHTMLImgTag &= TextBox4.Text & """"
 
             Do
                 Dim sFloodGates As Short
@@ -410,12 +412,12 @@ Public Class IMGinsert
         End Try
         ' The path is kept in lower case, so the prefix test and the generated names below are all
         ' lower case.
-        TextBox1.Text = LCase(OpenFileDialog1.FileName)
+        TextBox1.Text = LCase(Replace(OpenFileDialog1.FileName, "/", "\"))
 
         Try
             ' If no file was chosen, the name is empty, FromFile fails, and the handler leaves
             ' here.
-            PictureBox1.Image = Image.FromFile(TextBox1.Text)
+            PictureBox1.Image = Image.FromFile(Replace(TextBox1.Text, "\", "/"))
         Catch ex As Exception
             MsgBox("Please try that again--there's been a problem opening the indicated image file", MsgBoxStyle.Critical, Me.Text & " (Err 126)")
             Exit Sub
@@ -1006,7 +1008,7 @@ FTP_Busted:
         bRotFlag = False
 
         Try
-            PictureBox1.Image = Image.FromFile(TextBox1.Text)
+            PictureBox1.Image = Image.FromFile(Replace(TextBox1.Text, "\", "/"))
         Catch ex As Exception
             MsgBox("Please try that again--there's been a problem opening the indicated image file", MsgBoxStyle.Critical, Me.Text & " (Err 556)")
         End Try
@@ -1049,7 +1051,7 @@ FTP_Busted:
         bRotFlag = False
 
         Try
-            PictureBox1.Image = Image.FromFile(TextBox1.Text)
+            PictureBox1.Image = Image.FromFile(Replace(TextBox1.Text, "\", "/"))
         Catch ex As Exception
             MsgBox("Please try that again--there's been a problem opening the indicated image file", MsgBoxStyle.Critical, Me.Text & " (Err 596)")
         End Try
@@ -1108,7 +1110,7 @@ FTP_Busted:
             bRotFlag = False
 
             Try
-                PictureBox1.Image = Image.FromFile(TextBox1.Text)
+                PictureBox1.Image = Image.FromFile(Replace(TextBox1.Text, "\", "/"))
             Catch ex As Exception
                 MsgBox("Please try that again--there's been a problem opening the indicated image file", MsgBoxStyle.Critical, Me.Text & " (Err 636)")
             End Try
@@ -1160,7 +1162,7 @@ FTP_Busted:
             PictureBox1.SizeMode = PictureBoxSizeMode.Normal
             ' Shows the new file, which FormNewFileName placed at TextBox7 & TextBox8. Normal mode
             ' shows it at its real size instead of stretched.
-            PictureBox1.Image = Image.FromFile(TextBox7.Text & TextBox8.Text)
+            PictureBox1.Image = Image.FromFile(Replace(TextBox7.Text & TextBox8.Text, "\", "/"))
         Catch ex As Exception
             MsgBox("Please try that again--there's been a problem opening the indicated image file", MsgBoxStyle.Critical, Me.Text & " (Err 556)")
         End Try
@@ -1209,7 +1211,7 @@ FTP_Busted:
 
         Try
             PictureBox1.SizeMode = PictureBoxSizeMode.Normal
-            PictureBox1.Image = Image.FromFile(TextBox7.Text & TextBox8.Text)
+            PictureBox1.Image = Image.FromFile(Replace(TextBox7.Text & TextBox8.Text, "\", "/"))
         Catch ex As Exception
             MsgBox("Please try that again--there's been a problem opening the indicated image file", MsgBoxStyle.Critical, Me.Text & " (Err 556)")
         End Try
@@ -1585,7 +1587,7 @@ FTP_Busted:
 
         Try
             ' Only a preview, so a file that fails to load is ignored.
-            PictureBox1.Image = Image.FromFile(sWatermarkFilePath)
+            PictureBox1.Image = Image.FromFile(Replace(sWatermarkFilePath, "\", "/"))
         Catch ex As Exception
         End Try
 
@@ -1657,7 +1659,7 @@ FTP_Busted:
             PictureBox1.Visible = True
             ' A preview that fails to load is ignored. The watermarked file itself is already
             ' written.
-            PictureBox1.Image = Image.FromFile(WaterMarkFilePath)
+            PictureBox1.Image = Image.FromFile(Replace(WaterMarkFilePath, "\", "/"))
         Catch ex As Exception
         End Try
 
@@ -1678,7 +1680,7 @@ FTP_Busted:
         FolderBrowserDialog1.SelectedPath = sDefaultOutputImageFolder
         ' A cancelled dialog leaves SelectedPath as it was set above.
         FolderBrowserDialog1.ShowDialog()
-        sDefaultOutputImageFolder = FolderBrowserDialog1.SelectedPath
+        sDefaultOutputImageFolder = Replace(FolderBrowserDialog1.SelectedPath, "/", "\")
         TextBox7.Text = sDefaultOutputImageFolder
 
         If Mid(TextBox7.Text, Len(TextBox7.Text), 1) <> "\" Then

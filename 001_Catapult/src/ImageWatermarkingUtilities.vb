@@ -19,8 +19,8 @@ Namespace Catapult
         '  sLogofile = string containing logo file (image format) and path
         Public Sub WaterMarkIt(ByVal sInputString As String, ByVal sLogoFile As String, ByVal sOutputString As String)
 
-            OrigImage = DirectCast(Drawing.Image.FromFile((sInputString)), Bitmap)
-            WImage = DirectCast(Drawing.Image.FromFile((sLogoFile)), Bitmap)
+            OrigImage = DirectCast(Drawing.Image.FromFile(Replace(sInputString, "\", "/")), Bitmap)
+            WImage = DirectCast(Drawing.Image.FromFile(Replace(sLogoFile, "\", "/")), Bitmap)
 
             Dim wOutputImage As Bitmap
             Dim WImage1 As Bitmap
@@ -60,19 +60,19 @@ Namespace Catapult
             Try
                 Select Case nUseFormat
                     Case 0
-                        WImage1.Save(sOutputString, System.Drawing.Imaging.ImageFormat.Jpeg)
+                        WImage1.Save(Replace(sOutputString, "\", "/"), System.Drawing.Imaging.ImageFormat.Jpeg)
                     Case 1
-                        WImage1.Save(sOutputString, System.Drawing.Imaging.ImageFormat.Bmp)
+                        WImage1.Save(Replace(sOutputString, "\", "/"), System.Drawing.Imaging.ImageFormat.Bmp)
                     Case 2
-                        WImage1.Save(sOutputString, System.Drawing.Imaging.ImageFormat.Gif)
+                        WImage1.Save(Replace(sOutputString, "\", "/"), System.Drawing.Imaging.ImageFormat.Gif)
                     Case 3
-                        WImage1.Save(sOutputString, System.Drawing.Imaging.ImageFormat.Icon)
+                        WImage1.Save(Replace(sOutputString, "\", "/"), System.Drawing.Imaging.ImageFormat.Icon)
                     Case 4
-                        WImage1.Save(sOutputString, System.Drawing.Imaging.ImageFormat.Png)
+                        WImage1.Save(Replace(sOutputString, "\", "/"), System.Drawing.Imaging.ImageFormat.Png)
                     Case 5
-                        WImage1.Save(sOutputString, System.Drawing.Imaging.ImageFormat.Tiff)
+                        WImage1.Save(Replace(sOutputString, "\", "/"), System.Drawing.Imaging.ImageFormat.Tiff)
                     Case 6
-                        WImage1.Save(sOutputString, System.Drawing.Imaging.ImageFormat.Wmf)
+                        WImage1.Save(Replace(sOutputString, "\", "/"), System.Drawing.Imaging.ImageFormat.Wmf)
                 End Select
 
             Catch

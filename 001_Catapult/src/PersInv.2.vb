@@ -161,7 +161,8 @@ Partial Public Class PersInv
 
     Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
         Dim Item As String = ListBox1.Text
-        GroupBox1.Visible = False
+        ' The item already shown stays shown: Mono raises this event again after a double-click.
+        If Item <> TextBox10.Text Then GroupBox1.Visible = False
         ' Both pictures are cleared first, so a failed or empty path leaves that picture blank.
         PictureBox1.Image = Nothing
         PictureBox2.Image = Nothing
@@ -176,7 +177,7 @@ Partial Public Class PersInv
                 If sIDPdata(8, n) = "1" Then CheckBox1.Checked = True Else CheckBox1.Checked = False
                 If s <> "" And s <> Nothing Then
                     Try
-                        PictureBox1.Image = Image.FromFile(s)
+                        PictureBox1.Image = Image.FromFile(Replace(s, "\", "/"))
                     Catch ex As Exception
                         bKeepIt = True
                         GroupBox2.Visible = True
@@ -187,7 +188,7 @@ Partial Public Class PersInv
                 End If
                 If s2 <> "" And s2 <> Nothing Then
                     Try
-                        PictureBox2.Image = Image.FromFile(s2)
+                        PictureBox2.Image = Image.FromFile(Replace(s2, "\", "/"))
                     Catch ex As Exception
                         MsgBox("2nd image is not usable" & vbCrLf & s2 & vbCrLf & "Err: " & Err.Number & " " & Err.Description, MsgBoxStyle.Critical, Me.Text & " (1517)")
                         bKeepIt = True
@@ -264,7 +265,7 @@ Partial Public Class PersInv
             Exit Sub
         End If
         Try
-            PictureBox1.Image = Image.FromFile(TextBox4.Text, True)
+            PictureBox1.Image = Image.FromFile(Replace(TextBox4.Text, "\", "/"), True)
         Catch
             MsgBox("Sorry, that picture file cannot be used", MsgBoxStyle.Critical, Me.Text & " (1577)")
             Exit Sub
@@ -278,7 +279,7 @@ Partial Public Class PersInv
                     FileCopy(TextBox4.Text, Application.StartupPath & "\InsPics\" & sFilename)
                     ' The box is pointed at the local copy only after the copy succeeds. In the
                     ' branch below it is set before Save runs.
-                    TextBox4.Text = Application.StartupPath & "/InsPics/" & sFilename
+                    TextBox4.Text = Application.StartupPath & "\InsPics\" & sFilename
                 Catch
                     ' Error 55 is passed over without a message. Any other error is reported.
                     If Err.Number = 55 Then
@@ -288,8 +289,8 @@ Partial Public Class PersInv
                 End Try
             Else
                 Try
-                    TextBox4.Text = Trim(Application.StartupPath & "/InsPics/" & sFilename)
-                    PictureBox1.Image.Save(TextBox4.Text)
+                    TextBox4.Text = Trim(Application.StartupPath & "\InsPics\" & sFilename)
+                    PictureBox1.Image.Save(Replace(TextBox4.Text, "\", "/"))
                 Catch
                     If Err.Number = 5 Then
                     Else
@@ -307,7 +308,7 @@ Partial Public Class PersInv
                 If sExt = ".gif" Then
                     FileCopy(TextBox4.Text, s2 & "InsPics\" & sFilename)
                 Else
-                    PictureBox1.Image.Save(s2 & "InsPics/" & sFilename)
+                    PictureBox1.Image.Save(Replace(s2 & "InsPics\" & sFilename, "\", "/"))
                 End If
             Catch
                 MsgBox("I could not save this picture to backup for you as " & vbCrLf & s2 & "\InsPics\" & sFilename & vbCrLf & "Error " & Err.Number.ToString & ": " & Err.Description, MsgBoxStyle.Critical, Me.Text & " -- Critical error 1597")
@@ -320,7 +321,7 @@ Partial Public Class PersInv
                 If sExt = ".gif" Then
                     FileCopy(TextBox4.Text, s2 & "InsPics\" & sFilename)
                 Else
-                    PictureBox1.Image.Save(s2 & "InsPics/" & sFilename)
+                    PictureBox1.Image.Save(Replace(s2 & "InsPics\" & sFilename, "\", "/"))
                 End If
             Catch
                 MsgBox("I could not save this picture to backup for you as " & vbCrLf & s2 & "\InsPics\" & sFilename & vbCrLf & "Error " & Err.Number.ToString & ": " & Err.Description, MsgBoxStyle.Critical, Me.Text & " -- Critical error 1603")
@@ -336,7 +337,7 @@ Partial Public Class PersInv
             Exit Sub
         End If
         Try
-            PictureBox2.Image = Image.FromFile(TextBox6.Text, True)
+            PictureBox2.Image = Image.FromFile(Replace(TextBox6.Text, "\", "/"), True)
         Catch
             MsgBox("Sorry, that picture file cannot be used", MsgBoxStyle.Critical, Me.Text & " (1621)")
             Exit Sub
@@ -349,7 +350,7 @@ Partial Public Class PersInv
             If sExt = ".gif" Then
                 Try
                     FileCopy(TextBox6.Text, Application.StartupPath & "\InsPics\" & sFilename)
-                    TextBox6.Text = Application.StartupPath & "/InsPics/" & sFilename
+                    TextBox6.Text = Application.StartupPath & "\InsPics\" & sFilename
                 Catch
                     If Err.Number = 55 Then
                     Else
@@ -357,8 +358,8 @@ Partial Public Class PersInv
                     End If
                 End Try
             Else
-                TextBox6.Text = Trim(Application.StartupPath & "/InsPics/" & sFilename)
-                PictureBox2.Image.Save(TextBox6.Text)
+                TextBox6.Text = Trim(Application.StartupPath & "\InsPics\" & sFilename)
+                PictureBox2.Image.Save(Replace(TextBox6.Text, "\", "/"))
             End If
         Catch
             If Err.Number = 5 Then
@@ -373,7 +374,7 @@ Partial Public Class PersInv
                 If sExt = ".gif" Then
                     FileCopy(TextBox6.Text, s2 & "InsPics\" & sFilename)
                 Else
-                    PictureBox2.Image.Save(s2 & "InsPics/" & sFilename)
+                    PictureBox2.Image.Save(Replace(s2 & "InsPics\" & sFilename, "\", "/"))
                 End If
             Catch
                 MsgBox("I could not save this picture to backup for you as " & vbCrLf & s2 & "\InsPics\" & sFilename & vbCrLf & "Error " & Err.Number.ToString & ": " & Err.Description, MsgBoxStyle.Critical, Me.Text & " -- Critical error 1637")
@@ -386,7 +387,7 @@ Partial Public Class PersInv
                 If sExt = ".gif" Then
                     FileCopy(TextBox6.Text, s2 & "InsPics\" & sFilename)
                 Else
-                    PictureBox2.Image.Save(s2 & "InsPics/" & sFilename)
+                    PictureBox2.Image.Save(Replace(s2 & "InsPics\" & sFilename, "\", "/"))
                 End If
             Catch
                 MsgBox("I could not save this picture to backup for you as " & vbCrLf & s2 & "\InsPics\" & sFilename & vbCrLf & "Error " & Err.Number.ToString & ": " & Err.Description, MsgBoxStyle.Critical, Me.Text & " -- Critical error 1647")

@@ -136,9 +136,9 @@ Partial Public Class PersInv
         Place(GroupBox1, Button12, "...", 285, 234, 40)
         CheckBox1 = New CheckBox
         Place(GroupBox1, CheckBox1, "Deep storage", 100, 265, 180)
-        Button6 = New Button
+        Button6 = New Button With {.Visible = False}
         Place(GroupBox1, Button6, "Save", 10, 560, 75)
-        Button7 = New Button
+        Button7 = New Button With {.Visible = False}
         Place(GroupBox1, Button7, "Cancel", 95, 560, 75)
         Button5 = New Button
         Place(GroupBox1, Button5, "Close", 180, 560, 75)

@@ -286,7 +286,7 @@ SkipAll:
 
                 If (TextBox4.Text <> "") And (TextBox4.Text <> Nothing) Then
                     Try
-                        PictureBox1.Image = Image.FromFile(TextBox4.Text)
+                        PictureBox1.Image = Image.FromFile(Replace(TextBox4.Text, "\", "/"))
                     Catch erp As Exception
                         MsgBox("First image is not usable" & vbCrLf & TextBox4.Text & vbCrLf & "Err: " & Err.Number & " " & Err.Description, MsgBoxStyle.Critical, Me.Text & " (742)")
                         ' When an image fails to load, the search panel and list are shown again
@@ -301,7 +301,7 @@ SkipAll:
                 End If
                 If (TextBox6.Text <> "") And (TextBox6.Text <> Nothing) Then
                     Try
-                        PictureBox2.Image = Image.FromFile(TextBox6.Text)
+                        PictureBox2.Image = Image.FromFile(Replace(TextBox6.Text, "\", "/"))
                     Catch erp As Exception
                         MsgBox("2nd image is not usable" & vbCrLf & TextBox6.Text & vbCrLf & "Err: " & Err.Number & " " & Err.Description, MsgBoxStyle.Critical, Me.Text & " (747)")
                         bKeepIt = True
@@ -462,14 +462,14 @@ SkipAll:
                     Button8.Visible = True ' make 'next one' button visible here
                     If (TextBox4.Text <> "") And (TextBox4.Text <> Nothing) Then
                         Try
-                            PictureBox1.Image = Image.FromFile(TextBox4.Text)
+                            PictureBox1.Image = Image.FromFile(Replace(TextBox4.Text, "\", "/"))
                         Catch erp As Exception
                             MsgBox("First image is not usable", MsgBoxStyle.Critical, Me.Text & " (742)")
                         End Try
                     End If
                     If (TextBox6.Text <> "") And (TextBox6.Text <> Nothing) Then
                         Try
-                            PictureBox2.Image = Image.FromFile(TextBox6.Text)
+                            PictureBox2.Image = Image.FromFile(Replace(TextBox6.Text, "\", "/"))
                         Catch erp As Exception
                             MsgBox("2nd image is not usable", MsgBoxStyle.Critical, Me.Text & " (747)")
                         End Try
@@ -710,14 +710,14 @@ Cancelled:
 
                     If (TextBox4.Text <> "") And (TextBox4.Text <> Nothing) Then
                         Try
-                            PictureBox1.Image = Image.FromFile(TextBox4.Text)
+                            PictureBox1.Image = Image.FromFile(Replace(TextBox4.Text, "\", "/"))
                         Catch erp As Exception
                             MsgBox("First image is not usable", MsgBoxStyle.Critical, Me.Text & " (742)")
                         End Try
                     End If
                     If (TextBox6.Text <> "") And (TextBox6.Text <> Nothing) Then
                         Try
-                            PictureBox2.Image = Image.FromFile(TextBox6.Text)
+                            PictureBox2.Image = Image.FromFile(Replace(TextBox6.Text, "\", "/"))
                         Catch erp As Exception
                             MsgBox("2nd image is not usable", MsgBoxStyle.Critical, Me.Text & " (747)")
                         End Try

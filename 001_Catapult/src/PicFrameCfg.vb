@@ -629,7 +629,7 @@ Public Class PicFrameCfg
             Try
                 ' Image.FromFile keeps the file locked until the image is disposed. A missing
                 ' file, an empty path or a non-image file throws and lands in the catch.
-                PictureBox1.Image = Image.FromFile(TextBox1.Text)
+                PictureBox1.Image = Image.FromFile(Replace(TextBox1.Text, "\", "/"))
             Catch
                 MsgBox("Sorry, that image is not usable.", MsgBoxStyle.Critical, Text & " (599)")
                 ' Clearing the path keeps an unusable file from being returned by PictureFolder.

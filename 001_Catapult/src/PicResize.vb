@@ -37,17 +37,18 @@ Public Class PicResize
     End Sub
 
     ''' <summary>
-    ''' Hide, not Close, keeps the form and its entries readable after the dialog returns.
+    ''' Close ends the dialog and gives the owner back its input; a form shown with ShowDialog is
+    ''' not disposed on Close, so its entries stay readable after the dialog returns.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Me.Hide()
+        Me.Close()
 
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' Only this negative width marks a cancel; OK leaves the box as the user left it.
         TextBox1.Text = "-10"
-        Me.Hide()
+        Me.Close()
 
     End Sub
 

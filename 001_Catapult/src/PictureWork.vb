@@ -17,7 +17,7 @@ Public Class PictureWork
     ''' sInputFile, since the bitmap holds the input file open.
     ''' </summary>
     Public Sub RotateImage(ByVal sInputFile As String, ByVal Degrees As Integer, ByRef soutput As String)
-        Dim bmp As New Bitmap(sInputFile)
+        Dim bmp As New Bitmap(Replace(sInputFile, "\", "/"))
         Dim width As Integer = bmp.Width
         Dim height As Integer = bmp.Height
         Select Case Degrees
@@ -29,7 +29,7 @@ Public Class PictureWork
                 bmp.RotateFlip(RotateFlipType.Rotate270FlipNone)
         End Select
 
-        bmp.Save(soutput)
+        bmp.Save(Replace(soutput, "\", "/"))
     End Sub
 
 
@@ -42,8 +42,8 @@ Public Class PictureWork
 
         If sOutput = "" Or sOutput = vbNullString Then sOutput = BuildPicName(sInputFile, NewWidth, NewHeight)
 
-        Dim bitmap As Bitmap = New Bitmap(sInputFile)
-        Dim rawImage As Image = Image.FromFile(sInputFile)
+        Dim bitmap As Bitmap = New Bitmap(Replace(sInputFile, "\", "/"))
+        Dim rawImage As Image = Image.FromFile(Replace(sInputFile, "\", "/"))
         Dim rectangle As Rectangle
         Dim drawimage As Bitmap, graphic As Graphics
 
@@ -53,26 +53,26 @@ Public Class PictureWork
             Case 0
                 ' Assumes a three-letter extension: "a_200x100.png" becomes "a_200x100.jpg".
                 sOutput = Mid(sOutput, 1, Len(sOutput) - 3) + "jpg"
-                drawimage = New Bitmap(NewWidth, NewHeight, PixelFormat.Format64bppPArgb)
+                drawimage = New Bitmap(NewWidth, NewHeight, PixelFormat.Format32bppArgb)
             Case 1
                 sOutput = Mid(sOutput, 1, Len(sOutput) - 3) + "bmp"
-                drawimage = New Bitmap(NewWidth, NewHeight, PixelFormat.Format64bppPArgb)
+                drawimage = New Bitmap(NewWidth, NewHeight, PixelFormat.Format32bppArgb)
             Case 2
                 sOutput = Mid(sOutput, 1, Len(sOutput) - 3) + "gif"
-                drawimage = New Bitmap(NewWidth, NewHeight, PixelFormat.Format64bppPArgb)
+                drawimage = New Bitmap(NewWidth, NewHeight, PixelFormat.Format32bppArgb)
             Case 3
                 sOutput = Mid(sOutput, 1, Len(sOutput) - 3) + "ico"
                 ' Icons are capped at 64 on each side, and the capped size is also the drawing
                 ' rectangle, so the whole picture is squeezed into it.
                 If NewWidth > 64 Then NewWidth = 64
                 If NewHeight > 64 Then NewHeight = 64
-                drawimage = New Bitmap(NewWidth, NewHeight, PixelFormat.Format16bppRgb555)
+                drawimage = New Bitmap(NewWidth, NewHeight, PixelFormat.Format32bppArgb)
             Case 4
                 sOutput = Mid(sOutput, 1, Len(sOutput) - 3) + "png"
                 drawimage = New Bitmap(NewWidth, NewHeight, PixelFormat.Format32bppRgb)
             Case 5
                 sOutput = Mid(sOutput, 1, Len(sOutput) - 3) + "tif"
-                drawimage = New Bitmap(NewWidth, NewHeight, PixelFormat.Format64bppPArgb)
+                drawimage = New Bitmap(NewWidth, NewHeight, PixelFormat.Format32bppArgb)
             Case 6
                 sOutput = Mid(sOutput, 1, Len(sOutput) - 3) + "wmf"
                 drawimage = New Bitmap(NewWidth, NewHeight, PixelFormat.Format32bppRgb)
@@ -92,19 +92,19 @@ Public Class PictureWork
         Try
             Select Case nUseFormat
                 Case 0
-                    drawimage.Save(sOutput, System.Drawing.Imaging.ImageFormat.Jpeg)
+                    drawimage.Save(Replace(sOutput, "\", "/"), System.Drawing.Imaging.ImageFormat.Jpeg)
                 Case 1
-                    drawimage.Save(sOutput, System.Drawing.Imaging.ImageFormat.Bmp)
+                    drawimage.Save(Replace(sOutput, "\", "/"), System.Drawing.Imaging.ImageFormat.Bmp)
                 Case 2
-                    drawimage.Save(sOutput, System.Drawing.Imaging.ImageFormat.Gif)
+                    drawimage.Save(Replace(sOutput, "\", "/"), System.Drawing.Imaging.ImageFormat.Gif)
                 Case 3
-                    drawimage.Save(sOutput, System.Drawing.Imaging.ImageFormat.Icon)
+                    drawimage.Save(Replace(sOutput, "\", "/"), System.Drawing.Imaging.ImageFormat.Icon)
                 Case 4
-                    drawimage.Save(sOutput, System.Drawing.Imaging.ImageFormat.Png)
+                    drawimage.Save(Replace(sOutput, "\", "/"), System.Drawing.Imaging.ImageFormat.Png)
                 Case 5
-                    drawimage.Save(sOutput, System.Drawing.Imaging.ImageFormat.Tiff)
+                    drawimage.Save(Replace(sOutput, "\", "/"), System.Drawing.Imaging.ImageFormat.Tiff)
                 Case 6
-                    drawimage.Save(sOutput, System.Drawing.Imaging.ImageFormat.Wmf)
+                    drawimage.Save(Replace(sOutput, "\", "/"), System.Drawing.Imaging.ImageFormat.Wmf)
             End Select
         Catch
             MsgBox("Image resize failed" & Err.Description, MsgBoxStyle.Exclamation, "Error (77)")
@@ -124,7 +124,7 @@ Public Class PictureWork
     ''' Must run before GetPictureWidth or GetPictureHeight are read; until then they return 0.
     ''' </summary>
     Public Sub FormPictureSize(ByVal sinputfile As String)
-        Dim bitmap As Bitmap = New Bitmap(sinputfile)
+        Dim bitmap As Bitmap = New Bitmap(Replace(sinputfile, "\", "/"))
 
         NearWidth = bitmap.Width
         NearHeight = bitmap.Height

@@ -75,6 +75,23 @@ Public Class CarCostTests
             f.TextBox30, f.TextBox31, f.TextBox38, f.TextBox39, f.TextBox53, f.TextBox60, f.TextBox70, f.TextBox71, f.TextBox72, f.TextBox75}.Select(Function(t) t.Text).ToArray()
     End Function
 
+    ' The start with no argument runs CarCost as the program (its Exit ends the process; the test closes it instead).
+    <Fact>
+    Public Sub StartWithoutArgumentRunsCarCost()
+        Dim started As CarCost = Nothing
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick, Sub()
+                               started = Application.OpenForms.OfType(Of CarCost).FirstOrDefault(Function(o) o.bEndIt)
+                               If started Is Nothing Then Return
+                               t.Stop()
+                               started.bEndIt = False
+                               started.Close()
+                           End Sub
+        t.Start()
+        Startup.Main(New String() {})
+        Assert.NotNull(started)
+    End Sub
+
     <Fact>
     Public Sub LoadSetsCaptionsAndDefaultsThenReadsCarCostCfg()
         IO.File.Delete(Cfg("CarCost"))

@@ -14,14 +14,11 @@ Public Class ImageDialogTests
         Picture("img", "dog.jpg", 800, 600)
     End Sub
 
-    ' Mono's image library takes a path's backslashes literally while file IO maps them
-    ' (MONO_IOMAP), so each picture the dialogs read stands under both names: folder\name and folder/name.
     Private Sub Picture(folder As String, name As String, w As Integer, h As Integer)
         IO.Directory.CreateDirectory(Dir & "/" & folder)
         Using b As New Bitmap(w, h), g = Graphics.FromImage(b)
             g.Clear(If(folder = "logo", Color.Black, Color.White))
             g.FillRectangle(Brushes.Red, 0, 0, w \ 4, h \ 4)
-            b.Save(Dir & "/" & folder & "\" & name, Imaging.ImageFormat.Png)
             b.Save(Dir & "/" & folder & "/" & name, Imaging.ImageFormat.Png)
         End Using
     End Sub
@@ -102,6 +99,11 @@ Public Class ImageDialogTests
         Return CType(Part(f, name), Control)
     End Function
 
+    ' Raises an event of the form as the window manager does (Activated).
+    Private Shared Sub Raise(f As Form, name As String)
+        GetType(Form).GetMethod("On" & name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {EventArgs.Empty})
+    End Sub
+
     Private Shared Sub Click(f As Form, name As String)
         Dim p = Part(f, name)
         If TypeOf p Is Button Then CType(p, Button).PerformClick() Else CType(p, ToolStripItem).PerformClick()
@@ -120,7 +122,7 @@ Public Class ImageDialogTests
 
     Private Function NewImgInsert() As IMGinsert
         Dim d As IMGinsert = CType(Ui.Invoke(Function() New IMGinsert), IMGinsert)
-        d.SetImageFolder = Dir & "/img\"
+        d.SetImageFolder = Dir & "/img"
         d.SetServerFolder = "/images"
         d.OutputFolder = Dir & "/out"
         Return d
@@ -151,22 +153,22 @@ Public Class ImageDialogTests
     Public Sub PickShowsPreviewAndCopyDecision()
         Dim d = NewImgInsert()
         Dim outside = "", inside = "", preview As Size
-        Play(d, Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/pics\cat.jpg"),
+        Play(d, Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/pics/cat.jpg"),
              Ins(Sub(f)
                                 outside = Ctl(f, "Label8").Text & "|" & Ctl(f, "TextBox8").Text
                                 preview = CType(Ctl(f, "PictureBox1"), PictureBox).Image.Size
                                 Click(f, "Button30")
-                            End Sub), Pick(Dir & "/img\dog.jpg"),
+                            End Sub), Pick(Dir & "/img/dog.jpg"),
              Ins(Sub(f) inside = Ctl(f, "Label8").Text & "|" & Ctl(f, "TextBox4").Text))
         Assert.Equal("Image will be copied and used as file|cat.jpg", outside)
         Assert.Equal(New Size(800, 600), preview)
-        Assert.Equal("Image file to be used is|" & Dir & "/img\dog.jpg", inside)
+        Assert.Equal("Image file to be used is|" & Replace(Dir, "/", "\") & "\img\dog.jpg", inside)
     End Sub
 
     <Fact>
     Public Sub OkPutsImgTagOnClipboard()
         Dim d = NewImgInsert(), clip = ""
-        Play(d, Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/img\dog.jpg"),
+        Play(d, Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/img/dog.jpg"),
              Ins(Sub(f)
                                 Ctl(f, "TextBox2").Text = "2"
                                 Ctl(f, "TextBox3").Text = "300"
@@ -184,21 +186,24 @@ Public Class ImageDialogTests
     <Fact>
     Public Sub PathChoicesPutPathsOnClipboard()
         Dim clip As New List(Of String)
-        For Each choice In {"RadioButton2", "RadioButton3"}
-            Play(NewImgInsert(), Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/img\dog.jpg"),
+        For Each choice In {"RadioButton2", "RadioButton3", "RadioButton4"}
+            Play(NewImgInsert(), Ins(Sub(f)
+                                         Raise(f, "Activated")
+                                         Click(f, "Button30")
+                                     End Sub), Pick(Dir & "/img/dog.jpg"),
                  Ins(Sub(f)
                                     CType(Ctl(f, choice), RadioButton).Checked = True
                                     Click(f, "Button1")
                                     clip.Add(Clipboard.GetText())
                                 End Sub))
         Next
-        Assert.Equal({Dir & "/img\dog.jpg", Dir & "/out\dog.jpg"}, clip)
+        Assert.Equal({Replace(Dir, "/", "\") & "\img\dog.jpg", Dir & "/out\dog.jpg", "<IMG SRC=""" & Dir & "/img/dog.jpg"">"}, clip)
     End Sub
 
     <Fact>
     Public Sub CancelReturnsNothing()
         Dim d = NewImgInsert()
-        Play(d, Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/img\dog.jpg"), Ins(Sub(f) Click(f, "Button2")))
+        Play(d, Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/img/dog.jpg"), Ins(Sub(f) Click(f, "Button2")))
         Assert.True(d.Cancelled)
         Assert.Equal("", d.GetResults)
     End Sub
@@ -208,7 +213,7 @@ Public Class ImageDialogTests
         Dim d = NewImgInsert()
         d.OutputFolder = ""
         Dim mark = "", stays As Boolean
-        Play(d, Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/pics\cat.jpg"),
+        Play(d, Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/pics/cat.jpg"),
              Ins(Sub(f)
                                 Click(f, "Button1")
                                 mark = CType(Part(f, "ErrorProvider1"), ErrorProvider).GetError(Ctl(f, "TextBox7"))
@@ -225,16 +230,21 @@ Public Class ImageDialogTests
 
     <Fact>
     Public Sub ResizeWritesFilesOfTheChosenSize()
+        ' In the default format (.jpg), each file in the output folder; a cancelled resize writes none.
+        ' After each, the Image Tool takes input again.
         Dim made As New List(Of String)
-        ' PNG: Mono's image library has no 64-bit pixels, which the jpg, bmp, gif and tif sizes use.
-        Dim todo As New List(Of KeyValuePair(Of String, Action(Of Form))) From {Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/pics\cat.jpg"), Ins(Sub(f) Click(f, "PngToolStripMenuItem"))}
+        Dim todo As New List(Of KeyValuePair(Of String, Action(Of Form))) From {Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/pics/cat.jpg"),
+            Ins(Sub(f)
+                    Click(f, "CustomToolStripMenuItem")
+                    made.Add(f.Enabled & " " & Ctl(f, "TextBox8").Text)
+                End Sub), W("PicResize", Sub(r) Click(r, "Button2"))}
         For Each item In {"CustomToolStripMenuItem", "PercentageToolStripMenuItem", "WProportionalToolStripMenuItem", "HProportionalToolStripMenuItem",
                           "MiniToolStripMenuItem", "ThumbnailToolStripMenuItem", "X312ToolStripMenuItem", "Large600X468ToolStripMenuItem",
                           "AutoHomePageSmallImageToolStripMenuItem", "AutoMainLToolStripMenuItem"}
             Dim it = item
             todo.Add(Ins(Sub(f)
                              Click(f, it)
-                             made.Add(Info(Ctl(f, "TextBox4").Text))
+                             made.Add(f.Enabled & " " & Info(Dir & "/out/" & Ctl(f, "TextBox8").Text))
                          End Sub))
             If it = "CustomToolStripMenuItem" Then todo.Add(Resize("TextBox1", "120", "TextBox2", "90"))
             If it = "PercentageToolStripMenuItem" Then todo.Add(Resize("ComboBox1", "25"))
@@ -242,19 +252,19 @@ Public Class ImageDialogTests
             If it = "HProportionalToolStripMenuItem" Then todo.Add(Resize("TextBox2", "60"))
         Next
         Play(NewImgInsert(), todo.ToArray())
-        Assert.Equal({"120x90 Png 0", "200x150 Png 0", "400x300 Png 0", "80x60 Png 0", "150x80 Png 0", "200x100 Png 0",
-                      "400x320 Png 0", "600x400 Png 0", "133x100 Png 0", "400x300 Png 0"}, made)
+        Assert.Equal({"True cat.jpg", "True 120x90 Jpeg 0", "True 200x150 Jpeg 0", "True 400x300 Jpeg 0", "True 80x60 Jpeg 0", "True 150x80 Jpeg 0",
+                      "True 200x100 Jpeg 0", "True 400x320 Jpeg 0", "True 600x400 Jpeg 0", "True 133x100 Jpeg 0", "True 400x300 Jpeg 0"}, made)
     End Sub
 
     <Fact>
     Public Sub RotateWritesRotatedFiles()
         Dim made As New List(Of String)
-        Dim todo As New List(Of KeyValuePair(Of String, Action(Of Form))) From {Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/pics\cat.jpg")}
+        Dim todo As New List(Of KeyValuePair(Of String, Action(Of Form))) From {Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/pics/cat.jpg")}
         For Each item In {"DegreesToolStripMenuItem", "DegreesToolStripMenuItem1", "DegreesToolStripMenuItem2"}
             Dim it = item
             todo.Add(Ins(Sub(f)
                              Click(f, it)
-                             made.Add(Ctl(f, "TextBox8").Text & " " & Info(Ctl(f, "TextBox1").Text))
+                             made.Add(Ctl(f, "TextBox8").Text & " " & Info(Dir & "/out/" & Ctl(f, "TextBox8").Text))
                          End Sub))
         Next
         Play(NewImgInsert(), todo.ToArray())
@@ -264,11 +274,11 @@ Public Class ImageDialogTests
     <Fact>
     Public Sub FormatMenuChangesSavedFormat()
         Dim made = ""
-        Play(NewImgInsert(), Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/pics\cat.jpg"),
+        Play(NewImgInsert(), Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/pics/cat.jpg"),
              Ins(Sub(f)
                      Click(f, "PngToolStripMenuItem")
                      Click(f, "ThumbnailToolStripMenuItem")
-                     made = Ctl(f, "TextBox8").Text & " " & Info(Ctl(f, "TextBox4").Text)
+                     made = Ctl(f, "TextBox8").Text & " " & Info(Dir & "/out/" & Ctl(f, "TextBox8").Text)
                  End Sub))
         Assert.Equal("cat_200x100.png 200x100 Png 0", made)
     End Sub
@@ -278,8 +288,8 @@ Public Class ImageDialogTests
         Picture("logo", "big.png", 1000, 700)
         Picture("logo", "small.png", 100, 50)
         Dim d = NewImgInsert(), shown = "", center As Color
-        d.LogoFilePath = Dir & "/logo\big.png"
-        Play(d, Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/pics\cat.jpg"),
+        d.LogoFilePath = Dir & "/logo/big.png"
+        Play(d, Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/pics/cat.jpg"),
              Ins(Sub(f) Click(f, "AddWatermarkNowToolStripMenuItem")),
              Ins(Sub(f)
                      Click(f, "WatermarkFileToolStripMenuItem")
@@ -289,8 +299,8 @@ Public Class ImageDialogTests
                      Click(f, "Button4")
                      Ctl(f, "TextBox8").Text = "cat.jpg"
                      Click(f, "AddWatermarkNowToolStripMenuItem")
-                     shown = Ctl(f, "TextBox8").Text & " " & Info(Dir & "/out\cat_wWM.jpg")
-                     center = New Bitmap(Dir & "/out\cat_wWM.jpg").GetPixel(400, 300)
+                     shown = Ctl(f, "TextBox8").Text & " " & Info(Dir & "/out/cat_wWM.jpg")
+                     center = New Bitmap(Dir & "/out/cat_wWM.jpg").GetPixel(400, 300)
                  End Sub))
         Assert.Contains(Boxes, Function(b) b.Contains("Error 115"))
         Assert.Equal("cat_wWM.jpg 800x600 Jpeg 0", shown)
@@ -311,7 +321,7 @@ Public Class ImageDialogTests
     <Fact>
     Public Sub UploadPutsImageOnFtpServer()
         IO.File.Delete(FtpDir & "/dog.jpg")
-        Play(FtpDialog(FtpPass), Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/img\dog.jpg"), Ins(Sub(f) Click(f, "Button52")))
+        Play(FtpDialog(FtpPass), Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/img/dog.jpg"), Ins(Sub(f) Click(f, "Button52")))
         Assert.Equal(IO.File.ReadAllBytes(Dir & "/img/dog.jpg"), IO.File.ReadAllBytes(FtpDir & "/dog.jpg"))
         Assert.Single(Boxes)
     End Sub
@@ -320,10 +330,10 @@ Public Class ImageDialogTests
     Public Sub UploadReportsMissingSettingsAndRefusedLogin()
         Dim d = NewImgInsert()
         d.FTPServer = "127.0.0.1"
-        Play(d, Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/img\dog.jpg"), Ins(Sub(f) Click(f, "Button52")))
+        Play(d, Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/img/dog.jpg"), Ins(Sub(f) Click(f, "Button52")))
         Assert.Contains("not configured for FTP yet", Boxes.Last())
         Boxes.Clear()
-        Play(FtpDialog("wrong"), Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/img\dog.jpg"), Ins(Sub(f) Click(f, "Button52")))
+        Play(FtpDialog("wrong"), Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/img/dog.jpg"), Ins(Sub(f) Click(f, "Button52")))
         Assert.StartsWith("FTP ERROR: Unable to open FTP server at 127.0.0.1", Boxes(1))
         Assert.Contains("unable to setup an FTP connection", Boxes(2))
     End Sub
@@ -344,7 +354,7 @@ Public Class ImageDialogTests
     <Fact>
     Public Sub FrameModesReturnTheirSettings()
         Dim one = NewFrameCfg(1), folder = NewFrameCfg(2), web = NewFrameCfg(3), preview As Size
-        Play(one, Cfg(Sub(f) Click(f, "Button1")), Pick(Dir & "/pics\cat.jpg"),
+        Play(one, Cfg(Sub(f) Click(f, "Button1")), Pick(Dir & "/pics/cat.jpg"),
              Cfg(Sub(f)
                      preview = CType(Ctl(f, "PictureBox1"), PictureBox).Image.Size
                      Click(f, "Button3")
@@ -360,7 +370,7 @@ Public Class ImageDialogTests
                           Click(f, "Button3")
                       End Sub))
         Assert.Equal(New Size(800, 600), preview)
-        Assert.Equal("False 1 " & Dir & "/pics\cat.jpg", one.Cancelled & " " & one.FrameType & " " & one.PictureFolder)
+        Assert.Equal("False 1 " & Dir & "/pics/cat.jpg", one.Cancelled & " " & one.FrameType & " " & one.PictureFolder)
         Assert.Equal("False 2 " & Dir & "/pics 240", folder.Cancelled & " " & folder.FrameType & " " & folder.PictureFolder & " " & folder.PictureFrameSeconds)
         Assert.Equal("False 3 http://localhost/frame.htm 15", web.Cancelled & " " & web.FrameType & " " & web.PictureFrameURL & " " & web.PictureFrameURLRefresh)
     End Sub

@@ -63,9 +63,9 @@ Public Class PersInvTests
         Return s
     End Function
 
-    ' Raises a control's own event (Click, DoubleClick) as a user's mouse would.
+    ' Raises a control's own event (Click, DoubleClick, SelectedIndexChanged) as a user's mouse would.
     Private Shared Sub Raise(ByVal c As Control, ByVal sOn As String)
-        GetType(Control).GetMethod(sOn, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+        c.GetType().GetMethod(sOn, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
     Private Sub Add(ByVal f As PersInv, ByVal sID As String, Optional ByVal sName As String = "", Optional ByVal bDeep As Boolean = False)
@@ -76,9 +76,11 @@ Public Class PersInvTests
         f.Button6.PerformClick()
     End Sub
 
+    ' A double-click on the item, in Mono's order: the selection, DoubleClick, then SelectedIndexChanged once more.
     Private Sub Show(ByVal f As PersInv, ByVal sID As String)
         f.ListBox1.SelectedItem = sID
         Raise(f.ListBox1, "OnDoubleClick")
+        Raise(f.ListBox1, "OnSelectedIndexChanged")
     End Sub
 
     Private Shared Sub Wait(ByVal nSeconds As Double)
@@ -177,13 +179,15 @@ Public Class PersInvTests
     End Sub
 
     <Fact> Public Sub SearchFindsEachMatchThenNoMore()
-        Dim f = Screen()
-        Add(f, "red car")
-        Add(f, "blue car")
-        Add(f, "bike", "Red bike")
+        Dim a = Screen()
+        Add(a, "red car")
+        Add(a, "blue car")
+        Add(a, "bike", "Red bike")
+        Dim f = Screen() ' a fresh start: Find shows the item without Save and Cancel
         f.TextBox1.Text = "RED"
         f.Button2.PerformClick()
         Assert.Equal("red car", f.TextBox10.Text)
+        Assert.False(f.Button6.Visible Or f.Button7.Visible)
         Assert.True(f.Button8.Visible)
         f.Button8.PerformClick()
         Assert.Equal("bike", f.TextBox10.Text)
