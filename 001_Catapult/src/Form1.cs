@@ -211,10 +211,12 @@ namespace Catapult
             {
                 Thread.Sleep(2000);
                 Process razzle = Process.Start(@"report.htm");
+                razzle?.Dispose();
                 break;
             }
             // Kill ends the cmd process started above whether or not run.bat has finished.
             myhandle.Kill();
+            myhandle.Dispose();
         }
 
         private void simpleButton2_Click(object sender, EventArgs e)
@@ -380,9 +382,11 @@ namespace Catapult
             {
                 Thread.Sleep(500);
                 Process razzle = Process.Start(@"report.htm");
+                razzle?.Dispose();
                 break;
             }
             myhandle.Kill();        
+            myhandle.Dispose();
         }
 
         private void simpleButton28_Click(object sender, EventArgs e)
@@ -529,9 +533,11 @@ namespace Catapult
                 {
                     Thread.Sleep(500);
                     Process razzle = Process.Start(@"report.htm");
+                    razzle?.Dispose();
                     break;
                 }
                 myhandle.Kill();
+                myhandle.Dispose();
             }
             else
             {
@@ -590,9 +596,11 @@ namespace Catapult
                 {
                     Thread.Sleep(500);
                     Process razzle = Process.Start(@"report.htm");
+                    razzle?.Dispose();
                     break;
                 }
                 myhandle.Kill();
+                myhandle.Dispose();
             }
         }
 

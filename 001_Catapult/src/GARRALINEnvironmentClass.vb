@@ -122,22 +122,29 @@ Namespace Catapult
 
             Dim di As New DriveInfo(sGetInfoOnDrive)
 
+            ' A drive with no media in it (CD, removable) is not ready: it has no space, format or
+            ' label to read, and reading them throws.
+            lDriveAvailFreeSpace = 0
+            lDriveTotalSpace = 0
+            sDriveFormat = ""
+            sDriveVolLabel = ""
+            If di.IsReady Then
+                'Available Space
+                lDriveAvailFreeSpace = di.AvailableFreeSpace
 
-            'Available Space
-            lDriveAvailFreeSpace = di.AvailableFreeSpace
-
-            ' Set Total Size of drive.
-            lDriveTotalSpace = di.TotalSize
+                ' Set Total Size of drive.
+                lDriveTotalSpace = di.TotalSize
 
 
-            ' Set Drive Format
-            sDriveFormat = di.DriveFormat
+                ' Set Drive Format
+                sDriveFormat = di.DriveFormat
+            End If
 
             ' set Drive Name
             sDriveName = di.Name
 
             ' Set Drive Vol Label
-            sDriveVolLabel = di.VolumeLabel
+            If di.IsReady Then sDriveVolLabel = di.VolumeLabel
 
             'Set Drive Type
             nDriveType = di.DriveType

@@ -37,7 +37,8 @@ Namespace Catapult
             Dim p As IPAddress
 
 
-            ' Loop thru all NICs
+            ' Loop thru all NICs, counted again from the first on each call
+            nNICcounter = 0
             For Each adapter In NetworkInterface.GetAllNetworkInterfaces()
 
                 ' INITIALZE NIC STUFF

@@ -75,12 +75,12 @@ namespace Catapult
                     }catch
                     {
                         MessageBox.Show("No .NET here...lets try for Java");
+                        engine = 0;
                     }
                 }
-                // The file name is relative, so it is looked up in the current directory. This
-                // check runs even after the .NET form has closed normally, so a folder matching
-                // both tests shows the form twice, one after the other.
-                if (File.Exists("ObterenReports.jar"))
+                // The file name is relative, so it is looked up in the current directory. The jar
+                // is tried only when the .NET form was not shown or failed.
+                if (engine == 0 && File.Exists("ObterenReports.jar"))
                 {
                     try
                     {

@@ -67,7 +67,7 @@ Public Class SimpleFTP
         ' The connect call uses port 21 and service 1 (FTP). On a zero handle the class stays
         ' disconnected, so OpenConnection can be retried.
         If cls_handleConn = 0 Then
-            MsgBox("Unable to open FTP server at " & cls_sServerAddress & vbNewLine & "as user " & cls_sUserName & vbNewLine & "Pswd: " & sPassword & vbNewLine & "Port: " & 21, MsgBoxStyle.Critical, "FTP ERROR")
+            MsgBox("Unable to open FTP server at " & cls_sServerAddress & vbNewLine & "as user " & cls_sUserName & vbNewLine & "Port: " & 21, MsgBoxStyle.Critical, "FTP ERROR")
             GetErrorInfo("OpenConnection:ServerConnect")
             OpenConnection = False
             Exit Function
@@ -88,7 +88,10 @@ Public Class SimpleFTP
             cls_sUserName = Nothing
             FtpApi.InternetCloseHandle(cls_handleConn)
             ' The session handle is closed only when AutoCloseINET is set, which is the default.
-            If cls_bCloseInternet Then FtpApi.InternetCloseHandle(cls_handleSession)
+            If cls_bCloseInternet Then
+                FtpApi.InternetCloseHandle(cls_handleSession)
+                cls_handleSession = 0
+            End If
         Else
             cls_lErrorNumber = ERR_NO_CONNECTION
             cls_sErrorInfo = ERR_NO_CONNECTION_INFO

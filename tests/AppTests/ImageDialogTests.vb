@@ -335,6 +335,7 @@ Public Class ImageDialogTests
         Boxes.Clear()
         Play(FtpDialog("wrong"), Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/img/dog.jpg"), Ins(Sub(f) Click(f, "Button52")))
         Assert.StartsWith("FTP ERROR: Unable to open FTP server at 127.0.0.1", Boxes(1))
+        Assert.DoesNotContain("wrong", Boxes(1))
         Assert.Contains("unable to setup an FTP connection", Boxes(2))
     End Sub
     ' A PicFrameCfg set up as the example does: Initialize, then the frame type.
