@@ -688,7 +688,7 @@ ContinueOnOutput:
 		DATELEN = 0
 		
 		' Six characters are MMDDYY, or YYMMDD when the first pair exceeds 12. YYYY then holds two
-		' digits, and formats 4 and 5 read its characters 3 and 4.
+		' digits, and formats 4 and 5 take its last two.
 		If Len(ADATE) = 6 Then
 			MONTHSTRING = Mid(ADATE, 1, 2)
 			MONTHNUMBERED = CShort(Val(MONTHSTRING))
@@ -699,7 +699,7 @@ ContinueOnOutput:
 				YYYY = MONTHSTRING
 				MONTHSTRING = CURRENTDATESTR
 				MONTHNUMBERED = CShort(Val(MONTHSTRING))
-				CURRENTDATESTR = DATECHANGE
+				CURRENTDATESTR = Mid(ADATE, 5, 2)
 			End If
 		ElseIf Len(ADATE) = 8 Then 
 			' Read as YYYYMMDD only when the first two digits are 13 or more; otherwise the parts
@@ -739,9 +739,9 @@ ContinueOnOutput:
 			Case 3
 				DATESTR = MONTHSTRING & CURRENTDATESTR & YYYY
 			Case 4
-				DATESTR = MONTHSTRING & CURRENTDATESTR & Mid(YYYY, 3, 2)
+				DATESTR = MONTHSTRING & CURRENTDATESTR & Right(YYYY, 2)
 			Case 5
-				DATESTR = Mid(YYYY, 3, 2) & MONTHSTRING & CURRENTDATESTR
+				DATESTR = Right(YYYY, 2) & MONTHSTRING & CURRENTDATESTR
 			Case 6
 				DATESTR = Mid(CStr(CURMONTHS(MONTHNUMBERED)), 1, 3) & " " & CURRENTDATESTR & ", " & YYYY
 			Case 7

@@ -104,6 +104,10 @@ Public Class GarralinTests
             g.FormatDate(sIn, 2, sOut, nLen)
             Assert.StartsWith("07/17/", sOut)
         Next
+        g.FormatDate("840705", 4, sOut, nLen)
+        Assert.Equal("070584", sOut)
+        g.FormatDate("071784", 5, sOut, nLen)
+        Assert.Equal("840717", sOut)
         g.FormatDate("07/17/1984", 8, sOut, nLen)
         Assert.Equal("", sOut)
     End Sub
