@@ -97,7 +97,7 @@ Partial Public Class CarCost
             FileOpen(1, Application.StartupPath & CFGname, OpenMode.Input, OpenAccess.Read)
             ' This is reached only once the file has opened.
             bNewCfg = False
-            sLine = LineInput(1) : If Not sLine = "<CarCost>" Then MsgBox(sThisConfiguration & " is not a CarCost configuration file--try again.", vbCritical, Me.Text & " (6019)") : Exit Sub
+            sLine = LineInput(1) : If Not sLine = "<CarCost>" Then FileClose(1) : MsgBox(sThisConfiguration & " is not a CarCost configuration file--try again.", vbCritical, Me.Text & " (6019)") : Exit Sub
 
             ' If the file ends without </CarCost>, the loop falls through and the percentages are
             ' still recalculated below.
@@ -335,35 +335,35 @@ TheFinalPart:
 
     Private Sub KelleyBlueBookToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KelleyBlueBookToolStripMenuItem.Click
         ' The quotes keep a browser path containing spaces together as one program name.
-        Shell("""" & sUseBrowser & """" & "www.kbb.com", AppWinStyle.MaximizedFocus)
+        Shell("""" & sUseBrowser & """ " & "www.kbb.com", AppWinStyle.MaximizedFocus)
     End Sub
 
     Private Sub EdToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EdToolStripMenuItem.Click
-        Shell("""" & sUseBrowser & """" & "www.edmunds.com", AppWinStyle.MaximizedFocus)
+        Shell("""" & sUseBrowser & """ " & "www.edmunds.com", AppWinStyle.MaximizedFocus)
     End Sub
 
     Private Sub NADAcomToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NADAcomToolStripMenuItem.Click
-        Shell("""" & sUseBrowser & """" & "www.NADAguides.com", AppWinStyle.MaximizedFocus)
+        Shell("""" & sUseBrowser & """ " & "www.NADAguides.com", AppWinStyle.MaximizedFocus)
     End Sub
 
     Private Sub CarPricescomToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CarPricescomToolStripMenuItem.Click
-        Shell("""" & sUseBrowser & """" & "www.CarPrices.com", AppWinStyle.MaximizedFocus)
+        Shell("""" & sUseBrowser & """ " & "www.CarPrices.com", AppWinStyle.MaximizedFocus)
     End Sub
 
     Private Sub AutowebcomToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutowebcomToolStripMenuItem.Click
-        Shell("""" & sUseBrowser & """" & "www.AutoWeb.com", AppWinStyle.MaximizedFocus)
+        Shell("""" & sUseBrowser & """ " & "www.AutoWeb.com", AppWinStyle.MaximizedFocus)
     End Sub
 
     Private Sub AutoByTelcomToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoByTelcomToolStripMenuItem.Click
-        Shell("""" & sUseBrowser & """" & "www.AutoByTel.com", AppWinStyle.MaximizedFocus)
+        Shell("""" & sUseBrowser & """ " & "www.AutoByTel.com", AppWinStyle.MaximizedFocus)
     End Sub
 
     Private Sub BlackBookcomToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BlackBookcomToolStripMenuItem.Click
-        Shell("""" & sUseBrowser & """" & "www.BlackBookUSA.com", AppWinStyle.MaximizedFocus)
+        Shell("""" & sUseBrowser & """ " & "www.BlackBookUSA.com", AppWinStyle.MaximizedFocus)
     End Sub
 
     Private Sub AutomotivecomToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutomotivecomToolStripMenuItem.Click
-        Shell("""" & sUseBrowser & """" & "www.Automotive.com", AppWinStyle.MaximizedFocus)
+        Shell("""" & sUseBrowser & """ " & "www.Automotive.com", AppWinStyle.MaximizedFocus)
     End Sub
 
 End Class

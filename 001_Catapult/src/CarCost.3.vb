@@ -29,13 +29,13 @@ Partial Public Class CarCost
     ''' <summary>
     ''' Standard amortized payment: balance times r / (1 - (1 + r)^-n), with r the annual percent /
     ''' 100 / 12. For example, 10000 over 60 months at 6% gives r = 0.005 and a payment of 193.33. A
-    ''' zero rate makes the divisor 0, so the result is NaN.
+    ''' zero rate pays the balance in equal parts, 10000 / 60 = 166.67.
     ''' </summary>
     Private Function PAYMENTIS(ByVal dBalance As Double, ByVal nPeriods As Integer, ByVal dIntR As Double) As Double
         Dim dIntR2, dayfactor As Double
         dIntR2 = dIntR / 100 / 12
         dayfactor = 1 - ((1 + dIntR2) ^ (-nPeriods))
-        dayfactor = dIntR2 / dayfactor
+        If dIntR2 = 0 Then dayfactor = 1 / nPeriods Else dayfactor = dIntR2 / dayfactor
         ' Adding half a cent, plus a small margin, before Int rounds half-cents up even when the
         ' binary value sits just below the half.
         PAYMENTIS = Int(((dBalance * dayfactor) + 0.005000001) * 100) / 100
@@ -50,7 +50,7 @@ Partial Public Class CarCost
         OpenFileDialog1.ReadOnlyChecked = False
         OpenFileDialog1.CheckFileExists = True
         Try
-            OpenFileDialog1.ShowDialog()
+            If OpenFileDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
             CFGname = Replace(OpenFileDialog1.FileName, "/", "\")
         Catch ex As Exception
             Return
@@ -103,7 +103,7 @@ Partial Public Class CarCost
             TextBox43.Text = Val(TextBox43.Text) * (-1)
         End If
         TextBox56.Text = (Val(TextBox27.Text) * 0.5).ToString
-        If Val(TextBox23.Text) + Val(TextBox28.Text) > 5 Then TextBox56.Text = (Val(TextBox27.Text) * 0.4).ToString
+        If nZoo + Val(TextBox28.Text) > 5 Then TextBox56.Text = (Val(TextBox27.Text) * 0.4).ToString
         TextBox57.Text = (Val(TextBox27.Text) - Val(TextBox56.Text)).ToString
         ' TextBox42 is applied first, capped at TextBox27. TextBox41 then covers at most the
         ' remainder. For example, 10000, 8000 and 5000 give 8000 and 2000.
@@ -139,9 +139,8 @@ Partial Public Class CarCost
         End If
         TextBox59.Text = TextBox34.Text
         If TextBox59.Text = "" Or TextBox59.Text = Nothing Then TextBox59.Text = "0.00"
-        ' A zero in TextBox75 makes nInte infinite or NaN, and the CInt below then throws
-        ' OverflowException.
-        nInte = (nZoo1 / Val(TextBox75.Text)) * Val(TextBox53.Text)
+        ' A blank or zero TextBox75 counts no fuel.
+        If Val(TextBox75.Text) > 0 Then nInte = (nZoo1 / Val(TextBox75.Text)) * Val(TextBox53.Text) Else nInte = 0
 
         TextBox74.Text = CInt(nInte).ToString
         TextBox69.Text = (Val(TextBox57.Text) + Val(TextBox67.Text) + Val(TextBox66.Text) + Val(TextBox65.Text) + _
@@ -255,13 +254,13 @@ Partial Public Class CarCost
             Label25.Text = "Amount you keep"
             Label25.ForeColor = Color.Red
         End If
-        ' Only a nZoo of 1 to 5 picks a value. Otherwise TextBox44 keeps its previous text.
+        ' A nZoo of 1 to 5 picks that year's value; more years take the oldest, TextBox6.
         Select Case (nZoo - 1)
             Case 0 : TextBox44.Text = TextBox2.Text
             Case 1 : TextBox44.Text = TextBox3.Text
             Case 2 : TextBox44.Text = TextBox4.Text
             Case 3 : TextBox44.Text = TextBox5.Text
-            Case 4 : TextBox44.Text = TextBox6.Text
+            Case Is >= 4 : TextBox44.Text = TextBox6.Text
         End Select
 
         TextBox45.Text = (Val(TextBox32.Text) - Val(TextBox44.Text)).ToString
@@ -289,8 +288,8 @@ Partial Public Class CarCost
         TextBox50.Text = (Val(TextBox49.Text) + Val(TextBox38.Text)).ToString
 
         ' Running total of TextBox15 through TextBox19, one per year after the first. If nZoo - 1
-        ' is 0, none of these run and TextBox51 keeps its old text.
-        If nZoo - 1 >= 1 Then TextBox51.Text = TextBox15.Text
+        ' is 0, there is no year after the first and TextBox51 is 0.
+        If nZoo - 1 >= 1 Then TextBox51.Text = TextBox15.Text Else TextBox51.Text = "0"
         If nZoo - 1 >= 2 Then TextBox51.Text = (Val(TextBox15.Text) + Val(TextBox16.Text)).ToString
         If nZoo - 1 >= 3 Then TextBox51.Text = (Val(TextBox51.Text) + Val(TextBox17.Text)).ToString
         If nZoo - 1 >= 4 Then TextBox51.Text = (Val(TextBox51.Text) + Val(TextBox18.Text)).ToString
@@ -303,9 +302,8 @@ Partial Public Class CarCost
         TextBox55.Text = (Val(TextBox32.Text) * 0.01) * nZoo
 
         TextBox54.Text = TextBox26.Text
-        ' A zero in TextBox72 makes nInte infinite or NaN, and the CInt below then throws
-        ' OverflowException.
-        nInte = (nZoo1 / Val(TextBox72.Text)) * Val(TextBox53.Text)
+        ' A blank or zero TextBox72 counts no fuel.
+        If Val(TextBox72.Text) > 0 Then nInte = (nZoo1 / Val(TextBox72.Text)) * Val(TextBox53.Text) Else nInte = 0
 
         TextBox73.Text = CInt(nInte).ToString
 

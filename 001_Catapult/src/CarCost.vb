@@ -105,7 +105,7 @@ Partial Public Class CarCost
     ''' that box gets focus and later boxes are not examined.
     ''' </summary>
     Private Function EditEntries() As Boolean
-        EditEntries = False
+        EditEntries = True
         ' Clears earlier error marks first so a box that was corrected no longer shows its old
         ' message.
         ErrorProvider1.SetError(TextBox1, "")
@@ -273,7 +273,7 @@ Partial Public Class CarCost
     ''' bZeroOK True rejects only negative values; False rejects zero as well as negatives.
     ''' </summary>
     Private Function TextBoxEdit(ByVal TB As TextBox, ByVal bZeroOK As Boolean) As Boolean
-        TextBoxEdit = False
+        TextBoxEdit = True
         ' Val reads only the leading number and always uses "." as the decimal point, so "12abc"
         ' gives 12, "1,5" gives 1, and empty or non-numeric text gives 0. A blank box therefore
         ' counts as zero: it passes when zero is allowed and fails otherwise.
@@ -283,13 +283,13 @@ Partial Public Class CarCost
                 ' The error mark stays on the box until EditEntries clears it on the next run.
                 ErrorProvider1.SetError(TB, "Required numeric entry")
                 TB.Focus()
-                Return True
+                Return False
             End If
         Else
             If dTextBoxValue <= 0 Then
                 ErrorProvider1.SetError(TB, "Required numeric entry")
                 TB.Focus()
-                Return True
+                Return False
             End If
         End If
     End Function

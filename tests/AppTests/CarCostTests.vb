@@ -138,6 +138,14 @@ Public Class CarCostTests
         Assert.Equal("Loan Principle", f.Label35.Text)
         Assert.True(f.TextBox23.Visible And f.TextBox29.Visible)
         Assert.False(f.GroupBox5.Visible)
+        ' 80 months (7 years) at 0%, no miles per gallon: the oldest value ends it, the loan is repaid in equal parts, no fuel.
+        f.TextBox23.Text = "80" : f.TextBox24.Text = "0" : f.TextBox72.Text = "" : f.TextBox75.Text = "0"
+        Answering(Sub() f.Button2.PerformClick(), Press("No"))
+        Assert.Equal({"$12,000.00", "$8,000.00", "$235.00", "$0.00", "$0.00", "$0.00"}, {f.TextBox44.Text, f.TextBox45.Text, f.TextBox25.Text, f.TextBox26.Text, f.TextBox73.Text, f.TextBox74.Text})
+        ' 12 months: 1 year more on a 3-year-old minimum vehicle leaves it half its value.
+        f.TextBox23.Text = "12"
+        Answering(Sub() f.Button2.PerformClick(), Press("No"))
+        Assert.Equal("$7,500.00", f.TextBox56.Text)
         f.Close()
     End Sub
 
@@ -196,7 +204,7 @@ Public Class CarCostTests
             Assert.Equal({"Car cost (6019)"}, Answering(Sub() f = Opened(name), Press("OK")))
             Assert.Equal("15000", f.TextBox27.Text)
             f.Close()
-            ' The refused file stays open until the next load closes it: the second file has its own name.
+            ' A CarCost file with a key this version does not know:
             Write(name & "b", "<CarCost>", "<99>1</99>", "<27>8000</27>", "</CarCost>")
             Assert.Equal({"Car cost (6109)"}, Answering(Sub() f = Opened(name & "b"), Press("OK")))
             Assert.Equal("8000", f.TextBox27.Text)
@@ -218,6 +226,10 @@ Public Class CarCostTests
             Assert.Equal(name, f.TextBox71.Text)
             Assert.Equal("12345", f.TextBox27.Text)
             Assert.True(f.CheckBox1.Checked)
+            ' Cancel keeps the entries as they are.
+            f.TextBox27.Text = "555"
+            Answering(Sub() f.Button3.PerformClick(), Press("Cancel"))
+            Assert.Equal({name, "555"}, {f.TextBox71.Text, f.TextBox27.Text})
             f.Close()
         End Sub)
     End Sub
