@@ -28,6 +28,7 @@ Namespace Catapult
 
             ' create the original watermark
             WImage1 = AddWatermark(OrigImage, WImage, ImageWatermarkingUtilities.WatermarkLocation.MiddleCenter)
+            If WImage1 Is Nothing Then Exit Sub
 
             ' now add some small watermarks
             wOutputImage = AddWatermark(WImage1, WImage, ImageWatermarkingUtilities.WatermarkLocation.TopLeft)
@@ -217,8 +218,8 @@ Namespace Catapult
             wmStartX = Math.Max(wmStartX - 1, 0)
             wmStartY = Math.Max(wmStartY - 1, 0)
 
-            wmEndX = wmStartX + wmWidth - 1
-            wmEndY = wmStartY + wmHeight - 1
+            wmEndX = Math.Min(wmStartX + wmWidth, originalClone.Width) - 1
+            wmEndY = Math.Min(wmStartY + wmHeight, originalClone.Height) - 1
 
             tmpRenderWatermark.DrawImage(WatermarkImage, wmStartX, wmStartY)
 
@@ -231,7 +232,7 @@ Namespace Catapult
                     Dim currentColorCorner As Color = watermarkClone.GetPixel(x, y)
 
                     ' Darken up the color of this one
-                    If currentColorCorner.A >= 0 Then
+                    If currentColorCorner.A > 0 Then
 
                         Dim setColor As Color = originalClone.GetPixel(x, y)
                         Dim modValue As Single = 1.0F - ((1.0F - currentColorCorner.GetBrightness()) * 0.25F)

@@ -30,6 +30,7 @@ Public Class PictureWork
         End Select
 
         bmp.Save(Replace(soutput, "\", "/"))
+        bmp.Dispose()
     End Sub
 
 
@@ -85,8 +86,11 @@ Public Class PictureWork
         graphic.InterpolationMode = System.Drawing.Drawing2D.InterpolationMode.HighQualityBicubic
 
         rectangle = New Rectangle(0, 0, NewWidth, NewHeight)
-        graphic.DrawImage(rawImage, rectangle)
-        graphic.Dispose()
+        Try
+            graphic.DrawImage(rawImage, rectangle)
+        Finally
+            graphic.Dispose()
+        End Try
 
         ' A save failure is only reported; the name is still returned.
         Try
@@ -98,7 +102,11 @@ Public Class PictureWork
                 Case 2
                     drawimage.Save(Replace(sOutput, "\", "/"), System.Drawing.Imaging.ImageFormat.Gif)
                 Case 3
-                    drawimage.Save(Replace(sOutput, "\", "/"), System.Drawing.Imaging.ImageFormat.Icon)
+                    ' There is no icon encoder (ImageFormat.Icon would write PNG data), so the icon is
+                    ' made from the bitmap.
+                    Using icoFile As System.IO.FileStream = System.IO.File.Create(Replace(sOutput, "\", "/"))
+                        Icon.FromHandle(drawimage.GetHicon()).Save(icoFile)
+                    End Using
                 Case 4
                     drawimage.Save(Replace(sOutput, "\", "/"), System.Drawing.Imaging.ImageFormat.Png)
                 Case 5
@@ -109,9 +117,9 @@ Public Class PictureWork
         Catch
             MsgBox("Image resize failed" & Err.Description, MsgBoxStyle.Exclamation, "Error (77)")
         End Try
-        bitmap = Nothing
-        rawImage = Nothing
-        drawimage = Nothing
+        bitmap.Dispose()
+        rawImage.Dispose()
+        drawimage.Dispose()
         graphic = Nothing
         rectangle = Nothing
 
@@ -128,7 +136,7 @@ Public Class PictureWork
 
         NearWidth = bitmap.Width
         NearHeight = bitmap.Height
-        bitmap = Nothing
+        bitmap.Dispose()
     End Sub
 
     ReadOnly Property GetPictureWidth() As Integer

@@ -404,4 +404,23 @@ Public Class ImageDialogTests
                     End Sub))
         Assert.Empty(wrong)
     End Sub
+
+    <Fact>
+    Public Sub IconResizeAndClearLogoAreas()
+        ' An .ico resize writes an icon; the transparent half of a logo leaves the picture unmarked.
+        Dim pw As New PictureWork
+        pw.SetOutputForm = 3
+        Using i As New Icon(pw.ResizeImage(Dir & "/pics/cat.jpg", 200, 100, Dir & "/out/cat.ico"))
+            Assert.Equal(New Size(64, 64), i.Size)
+        End Using
+        Using logo As New Bitmap(100, 50), g = Graphics.FromImage(logo)
+            g.FillRectangle(Brushes.Black, 0, 0, 50, 50)
+            logo.Save(Dir & "/logo.png", Imaging.ImageFormat.Png)
+        End Using
+        Call New ImageWatermarkingUtilities().WaterMarkIt(Dir & "/pics/cat.jpg", Dir & "/logo.png", Dir & "/out/cat_wWM.jpg")
+        Using b As New Bitmap(Dir & "/out/cat_wWM.jpg")
+            Assert.InRange(b.GetPixel(370, 300).G, 170, 210)
+            Assert.InRange(b.GetPixel(430, 300).G, 240, 255)
+        End Using
+    End Sub
 End Class
