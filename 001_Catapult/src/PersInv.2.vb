@@ -34,12 +34,12 @@ Partial Public Class PersInv
     Friend WithEvents CopyPicturesToBackupPaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
-        ' The flag chooses which delay the shared text box sets. CInt throws on text that is not a
-        ' number.
+        ' The flag chooses which delay the shared text box sets. Val reads text that is not a
+        ' number, or nothing, as 0: no timeout.
         If bMultiPurposeFlag = True Then
-            sWholeDelay = CInt(TextBox12.Text)
+            sWholeDelay = CInt(Val(TextBox12.Text))
         Else
-            sPartialDelay = CInt(TextBox12.Text)
+            sPartialDelay = CInt(Val(TextBox12.Text))
         End If
         ' Keeps the whole delay at least as long as the partial delay, e.g. partial 30 and whole
         ' 20 makes whole 30.
@@ -92,14 +92,13 @@ Partial Public Class PersInv
             FileOpen(1, "c:\catapult.bat", OpenMode.Output, OpenAccess.Write)
         Catch
             MsgBox("Unable to write c:\catapult.bat file for this URL:" & vbCrLf & TextBox11.Text & vbCrLf & Err.Description, MsgBoxStyle.Critical, Me.Text & " (1767)")
+            Exit Sub
         End Try
         ' Double quotes are removed so the URL cannot close its quoted argument. Percent signs are
         ' doubled so cmd does not read them as variables, e.g. "a%20b" becomes "a%%20b".
         Dim sUrl As String = Replace(Replace(TextBox11.Text, Chr(34), ""), "%", "%%")
-        ' taskkill /F /IM cmd.exe ends every running cmd.exe process, including the console of
-        ' this batch file.
+        ' Exit ends the console of this batch file only; other command windows stay open.
         sBat = "Start " & Chr(34) & "c:\program files\internet explorer\iexplore.exe" & Chr(34) & " " & Chr(34) & sUrl & Chr(34) & vbCrLf & _
-        "taskkill /F /IM cmd.exe" & vbCrLf & _
         "Exit"
         Print(1, sBat)
         FileClose(1)
@@ -163,7 +162,10 @@ Partial Public Class PersInv
         Dim Item As String = ListBox1.Text
         ' The item already shown stays shown: Mono raises this event again after a double-click.
         If Item <> TextBox10.Text Then GroupBox1.Visible = False
-        ' Both pictures are cleared first, so a failed or empty path leaves that picture blank.
+        ' Both pictures are released and cleared first, so a failed or empty path leaves that picture
+        ' blank and the files shown before are let go.
+        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
+        If PictureBox2.Image IsNot Nothing Then PictureBox2.Image.Dispose()
         PictureBox1.Image = Nothing
         PictureBox2.Image = Nothing
         ' Scans all 1024 slots, so the second dimension of sIDPdata must hold at least 1024
@@ -179,11 +181,11 @@ Partial Public Class PersInv
                     Try
                         PictureBox1.Image = Image.FromFile(Replace(s, "\", "/"))
                     Catch ex As Exception
+                        MsgBox("First image is not usable" & vbCrLf & s & vbCrLf & "Err: " & Err.Number & " " & Err.Description, MsgBoxStyle.Critical, Me.Text & " (742)")
                         bKeepIt = True
                         GroupBox2.Visible = True
                         TextBox1.Visible = True
                         ListBox1.Visible = True
-                        Exit For
                     End Try
                 End If
                 If s2 <> "" And s2 <> Nothing Then
@@ -277,8 +279,8 @@ Partial Public Class PersInv
             If sExt = ".gif" Then
                 Try
                     FileCopy(TextBox4.Text, Application.StartupPath & "\InsPics\" & sFilename)
-                    ' The box is pointed at the local copy only after the copy succeeds. In the
-                    ' branch below it is set before Save runs.
+                    ' The box is pointed at the local copy only after the copy succeeds, here and
+                    ' in the branch below.
                     TextBox4.Text = Application.StartupPath & "\InsPics\" & sFilename
                 Catch
                     ' Error 55 is passed over without a message. Any other error is reported.
@@ -289,8 +291,8 @@ Partial Public Class PersInv
                 End Try
             Else
                 Try
+                    PictureBox1.Image.Save(Replace(Trim(Application.StartupPath & "\InsPics\" & sFilename), "\", "/"))
                     TextBox4.Text = Trim(Application.StartupPath & "\InsPics\" & sFilename)
-                    PictureBox1.Image.Save(Replace(TextBox4.Text, "\", "/"))
                 Catch
                     If Err.Number = 5 Then
                     Else
@@ -343,30 +345,32 @@ Partial Public Class PersInv
             Exit Sub
         End Try
         Dim s2 As String
-        ' Unlike ShowPic1, this local InsPics copy does not depend on the Copy picture here menu
-        ' item.
+        ' As in ShowPic1, the local InsPics copy is made only when the Copy picture here menu item
+        ' is checked.
         Dim sFilename As String = ParseOutFileName(TextBox6.Text)
-        Try
-            If sExt = ".gif" Then
-                Try
-                    FileCopy(TextBox6.Text, Application.StartupPath & "\InsPics\" & sFilename)
-                    TextBox6.Text = Application.StartupPath & "\InsPics\" & sFilename
-                Catch
-                    If Err.Number = 55 Then
-                    Else
-                        MsgBox("I could not save this picture here for you as " & vbCrLf & Application.StartupPath & "\InsPics\" & sFilename & vbCrLf & "Error " & Err.Number.ToString & ": " & Err.Description, MsgBoxStyle.Critical, Me.Text & " -- Critical error 1583")
-                    End If
-                End Try
-            Else
-                TextBox6.Text = Trim(Application.StartupPath & "\InsPics\" & sFilename)
-                PictureBox2.Image.Save(Replace(TextBox6.Text, "\", "/"))
-            End If
-        Catch
-            If Err.Number = 5 Then
-            Else
-                MsgBox("I could not save this picture here for you as " & vbCrLf & Application.StartupPath & "\InsPics\" & sFilename & vbCrLf & Err.Number.ToString & ": " & Err.Description, MsgBoxStyle.Critical, Me.Text & " -- Critical error 1627")
-            End If
-        End Try
+        If CopyPicturehereToolStripMenuItem.Checked = True Then
+            Try
+                If sExt = ".gif" Then
+                    Try
+                        FileCopy(TextBox6.Text, Application.StartupPath & "\InsPics\" & sFilename)
+                        TextBox6.Text = Application.StartupPath & "\InsPics\" & sFilename
+                    Catch
+                        If Err.Number = 55 Then
+                        Else
+                            MsgBox("I could not save this picture here for you as " & vbCrLf & Application.StartupPath & "\InsPics\" & sFilename & vbCrLf & "Error " & Err.Number.ToString & ": " & Err.Description, MsgBoxStyle.Critical, Me.Text & " -- Critical error 1583")
+                        End If
+                    End Try
+                Else
+                    PictureBox2.Image.Save(Replace(Trim(Application.StartupPath & "\InsPics\" & sFilename), "\", "/"))
+                    TextBox6.Text = Trim(Application.StartupPath & "\InsPics\" & sFilename)
+                End If
+            Catch
+                If Err.Number = 5 Then
+                Else
+                    MsgBox("I could not save this picture here for you as " & vbCrLf & Application.StartupPath & "\InsPics\" & sFilename & vbCrLf & Err.Number.ToString & ": " & Err.Description, MsgBoxStyle.Critical, Me.Text & " -- Critical error 1627")
+                End If
+            End Try
+        End If
         If CopyPicturesToBackupPaToolStripMenuItem.Checked = True Then
             s2 = GetFolderPath(sBUPath)
             sFilename = ParseOutFileName(TextBox6.Text)

@@ -30,6 +30,8 @@ Partial Public Class PersInv
                         GoTo gotslot
                     End If
                 Next
+                MsgBox("All 1024 item slots are in use--delete an item 1st.", MsgBoxStyle.Exclamation, Me.Text & " (276)")
+                GoTo ExitSub
             End If
 
             If bChangeFlag Then
@@ -286,21 +288,22 @@ SkipAll:
 
                 If (TextBox4.Text <> "") And (TextBox4.Text <> Nothing) Then
                     Try
+                        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose() : PictureBox1.Image = Nothing
                         PictureBox1.Image = Image.FromFile(Replace(TextBox4.Text, "\", "/"))
                     Catch erp As Exception
                         MsgBox("First image is not usable" & vbCrLf & TextBox4.Text & vbCrLf & "Err: " & Err.Number & " " & Err.Description, MsgBoxStyle.Critical, Me.Text & " (742)")
-                        ' When an image fails to load, the search panel and list are shown again
-                        ' and the scan stops, so a failed first picture also leaves the second
-                        ' unloaded.
+                        ' When an image fails to load, the search panel and list are shown again;
+                        ' a failed first picture still lets the second load, a failed second stops
+                        ' the scan.
                         bKeepIt = True
                         GroupBox2.Visible = True
                         TextBox1.Visible = True
                         ListBox1.Visible = True
-                        Exit For
                     End Try
                 End If
                 If (TextBox6.Text <> "") And (TextBox6.Text <> Nothing) Then
                     Try
+                        If PictureBox2.Image IsNot Nothing Then PictureBox2.Image.Dispose() : PictureBox2.Image = Nothing
                         PictureBox2.Image = Image.FromFile(Replace(TextBox6.Text, "\", "/"))
                     Catch erp As Exception
                         MsgBox("2nd image is not usable" & vbCrLf & TextBox6.Text & vbCrLf & "Err: " & Err.Number & " " & Err.Description, MsgBoxStyle.Critical, Me.Text & " (747)")
@@ -462,6 +465,7 @@ SkipAll:
                     Button8.Visible = True ' make 'next one' button visible here
                     If (TextBox4.Text <> "") And (TextBox4.Text <> Nothing) Then
                         Try
+                            If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose() : PictureBox1.Image = Nothing
                             PictureBox1.Image = Image.FromFile(Replace(TextBox4.Text, "\", "/"))
                         Catch erp As Exception
                             MsgBox("First image is not usable", MsgBoxStyle.Critical, Me.Text & " (742)")
@@ -469,6 +473,7 @@ SkipAll:
                     End If
                     If (TextBox6.Text <> "") And (TextBox6.Text <> Nothing) Then
                         Try
+                            If PictureBox2.Image IsNot Nothing Then PictureBox2.Image.Dispose() : PictureBox2.Image = Nothing
                             PictureBox2.Image = Image.FromFile(Replace(TextBox6.Text, "\", "/"))
                         Catch erp As Exception
                             MsgBox("2nd image is not usable", MsgBoxStyle.Critical, Me.Text & " (747)")
@@ -563,7 +568,6 @@ Cancelled:
         WriteData()
         sThisNetworkPath = myselectbrowse.TextBox1.Text
         myselectbrowse = Nothing
-        ConfigurationTouseToolStripMenuItem.Enabled = True
         ConfigurationTouseToolStripMenuItem.PerformClick()
         Label9.Visible = True
         MenuStrip1.Enabled = True
@@ -573,15 +577,15 @@ Cancelled:
         ListBox1.Visible = True
         TextBox1.Visible = True
         Button2.Visible = True
-        ' An empty list goes straight into add mode.
-        If ListBox1.Items.Count = 0 Then
-            AddToolStripMenuItem.PerformClick()
-        End If
         ResetStartTimer2()
         bAddFlag = False
         bChangeFlag = False
         bDelFlag = False
         Label13.Text = ""
+        ' An empty list goes straight into add mode, after the modes above are reset.
+        If ListBox1.Items.Count = 0 Then
+            AddToolStripMenuItem.PerformClick()
+        End If
         bKeepIt = False
 
 Cancelled:
@@ -608,7 +612,7 @@ Cancelled:
         Else
             CopyPicturesToBackupPaToolStripMenuItem.Enabled = False
             BackupPathoptionalToolStripMenuItem.Checked = False
-            BackupPathoptionalToolStripMenuItem.Enabled = False
+            BackupPathoptionalToolStripMenuItem.Enabled = True
         End If
         WriteData()
         Label9.Visible = True
@@ -619,14 +623,14 @@ Cancelled:
         ListBox1.Visible = True
         TextBox1.Visible = True
         Button2.Visible = True
-        If ListBox1.Items.Count = 0 Then
-            AddToolStripMenuItem.PerformClick()
-        End If
         ResetStartTimer2()
         bAddFlag = False
         bChangeFlag = False
         bDelFlag = False
         Label13.Text = ""
+        If ListBox1.Items.Count = 0 Then
+            AddToolStripMenuItem.PerformClick()
+        End If
 
 Cancelled:
     End Sub
@@ -710,6 +714,7 @@ Cancelled:
 
                     If (TextBox4.Text <> "") And (TextBox4.Text <> Nothing) Then
                         Try
+                            If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose() : PictureBox1.Image = Nothing
                             PictureBox1.Image = Image.FromFile(Replace(TextBox4.Text, "\", "/"))
                         Catch erp As Exception
                             MsgBox("First image is not usable", MsgBoxStyle.Critical, Me.Text & " (742)")
@@ -717,6 +722,7 @@ Cancelled:
                     End If
                     If (TextBox6.Text <> "") And (TextBox6.Text <> Nothing) Then
                         Try
+                            If PictureBox2.Image IsNot Nothing Then PictureBox2.Image.Dispose() : PictureBox2.Image = Nothing
                             PictureBox2.Image = Image.FromFile(Replace(TextBox6.Text, "\", "/"))
                         Catch erp As Exception
                             MsgBox("2nd image is not usable", MsgBoxStyle.Critical, Me.Text & " (747)")

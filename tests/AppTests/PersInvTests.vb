@@ -109,9 +109,12 @@ Public Class PersInvTests
         Assert.Equal(IO.Path.Combine(sDir, "back.gif"), f.TextBox6.Text)
         Assert.NotNull(f.PictureBox1.Image)
         Assert.NotNull(f.PictureBox2.Image)
+        Dim oShown As Image = f.PictureBox1.Image
+        f.ListBox1.SelectedIndex = -1
+        Assert.Throws(Of ArgumentException)(Function() oShown.Width) ' released with its file
     End Sub
 
-    <Fact> Public Sub AddRefusesPictureThatIsNoImage()
+    <Fact> Public Sub AddRefusesPictureThatIsNoImageOrCannotBeCopied()
         Dim f = Screen()
         Using d As New Dialogs
             f.AddToolStripMenuItem.PerformClick()
@@ -125,6 +128,27 @@ Public Class PersInvTests
         End Using
         Assert.Null(f.PictureBox1.Image)
         Assert.Null(f.PictureBox2.Image)
+        Dim sPic As String = Picture("kept.jpg"), sBlock As String = Application.StartupPath & "/InsPics/kept.jpg"
+        IO.Directory.CreateDirectory(sBlock) ' the local copy cannot be written
+        f.TextBox4.Text = sPic
+        f.TextBox6.Text = sPic
+        Using d As New Dialogs
+            f.ShowPic1()
+            f.ShowPic2()
+        End Using
+        IO.Directory.Delete(sBlock)
+        Assert.Equal({sPic, sPic}, {f.TextBox4.Text, f.TextBox6.Text})
+    End Sub
+
+    <Fact> Public Sub AddRefusesAnItemWhenAll1024SlotsAreUsed()
+        IO.File.WriteAllText(sDataFile, "<PersInv>" & vbCrLf & String.Join(vbCrLf, Enumerable.Range(0, 1024).Select(Function(i) "<0>" & i & "</0>")) & vbCrLf & "</PersInv>" & vbCrLf)
+        Dim f = Screen()
+        Using d As New Dialogs
+            Add(f, "extra")
+            Assert.True(d.Seen("(276)"))
+        End Using
+        Assert.Equal(1024, f.ListBox1.Items.Count)
+        Assert.Contains("<0>0</0>", IO.File.ReadAllText(sDataFile))
     End Sub
 
     <Fact> Public Sub ChangeRewritesTheItem()
@@ -223,17 +247,23 @@ Public Class PersInvTests
 
     <Fact> Public Sub SharePathBackupPathAndConfigurationToUse()
         Dim f = Screen()
-        Add(f, "local item")
         Dim sShare As String = IO.Path.Combine(sDir, "share.cfg"), sBU As String = IO.Path.Combine(sDir, "bu.cfg")
-        Using d As New Dialogs With {.Path = sShare}
+        Using d As New Dialogs With {.Path = sBU}
+            f.BackupPathoptionalToolStripMenuItem.PerformClick() ' the list is empty: the add form opens
+            f.TextBox10.Text = "local item"
+            f.Button6.PerformClick()
+            Assert.Equal("local item", Listed(f))
+            d.Path = sShare
             f.SharePathoptionalToolStripMenuItem.PerformClick()
-            d.Path = sBU
-            f.BackupPathoptionalToolStripMenuItem.PerformClick()
         End Using
         Assert.True(f.SharePathoptionalToolStripMenuItem.Checked And f.CopyPicturesToSharePathToolStripMenuItem.Enabled)
         Assert.True(f.BackupPathoptionalToolStripMenuItem.Checked And f.CopyPicturesToBackupPaToolStripMenuItem.Enabled)
         Assert.True(f.GroupBox3.Visible And f.RadioButton1.Checked)
         Assert.Contains("<0>local item</0>", IO.File.ReadAllText(sBU))
+        Using d As New Dialogs With {.Path = ""}
+            f.BackupPathoptionalToolStripMenuItem.PerformClick() ' the backup path cleared
+        End Using
+        Assert.True(f.BackupPathoptionalToolStripMenuItem.Enabled And Not f.CopyPicturesToBackupPaToolStripMenuItem.Enabled)
         f.RadioButton2.PerformClick() ' the share's data file
         Assert.False(f.GroupBox3.Visible)
         IO.File.WriteAllText(sShare, IO.File.ReadAllText(sShare).Replace("local item", "shared item"))
@@ -256,6 +286,10 @@ Public Class PersInvTests
         Dim f = Screen()
         Add(f, "pen")
         f.MaxItemDisplayTimeToolStripMenuItem.PerformClick()
+        f.TextBox12.Text = "" ' no timeout
+        f.Button9.PerformClick()
+        f.MaxItemDisplayTimeToolStripMenuItem.PerformClick()
+        Assert.Equal("0", f.TextBox12.Text)
         f.TextBox12.Text = "2"
         f.Button9.PerformClick()
         f.MaxPageDisplayTimeToolStripMenuItem.PerformClick()
@@ -296,14 +330,18 @@ Public Class PersInvTests
         f.Button6.PerformClick()
         Show(f, "bond")
         Dim sCwd As String = Environment.CurrentDirectory
-        IO.Directory.CreateDirectory(IO.Path.Combine(sDir, "c:")) ' Mono reads c:\catapult.bat as c:/catapult.bat, a relative path
         Environment.CurrentDirectory = sDir
         Try
+            Using d As New Dialogs
+                f.Button10.PerformClick() ' no folder c: yet: the batch file cannot be written
+                Assert.True(d.Seen("(1767)"))
+            End Using
+            IO.Directory.CreateDirectory(IO.Path.Combine(sDir, "c:")) ' Mono reads c:\catapult.bat as c:/catapult.bat, a relative path
             Try
                 f.Button10.PerformClick()
             Catch ex As IO.FileNotFoundException ' Shell: no Windows command interpreter here
             End Try
-            Assert.Equal("Start ""c:\program files\internet explorer\iexplore.exe"" ""http://example.test/a%%20b?q=x""" & vbCrLf & "taskkill /F /IM cmd.exe" & vbCrLf & "Exit", IO.File.ReadAllText(IO.Path.Combine(sDir, "c:", "catapult.bat")))
+            Assert.Equal("Start ""c:\program files\internet explorer\iexplore.exe"" ""http://example.test/a%%20b?q=x""" & vbCrLf & "Exit", IO.File.ReadAllText(IO.Path.Combine(sDir, "c:", "catapult.bat")))
         Finally
             Environment.CurrentDirectory = sCwd
         End Try
