@@ -573,8 +573,8 @@ Public Class PicFrameCfg
         ' A single picture needs no interval, so only the other two modes are checked.
         If Not RadioButton1.Checked Then
             ' Val reads the leading number and gives 0 for blank or non-numeric text. For example,
-            ' "90s" gives 90 and "abc" gives 0.
-            If Val(ComboBox2.Text) <= 0 And Val(ComboBox3.Text) <= 0 Then
+            ' "90s" gives 90 and "abc" gives 0. Each mode needs its own interval.
+            If (RadioButton2.Checked And Val(ComboBox2.Text) <= 0) Or (RadioButton3.Checked And Val(ComboBox3.Text) <= 0) Then
                 If RadioButton2.Checked Then ErrorProvider1.SetError(ComboBox2, "You must specify a rotation interval--we recommend at least 240 seconds")
                 If RadioButton3.Checked Then ErrorProvider1.SetError(ComboBox3, "You must specify a refresh interval.")
                 ' Leaves the dialog open with the error icon shown.

@@ -381,9 +381,12 @@ Public Class ImageDialogTests
         Dim c = NewFrameCfg(2), marks As New List(Of String)
         Play(c, Cfg(Sub(f)
                         Dim ep = CType(Part(f, "ErrorProvider1"), ErrorProvider)
+                        ' The other mode's interval does not stand in for the chosen one.
+                        Ctl(f, "ComboBox3").Text = "5"
                         Click(f, "Button3")
                         marks.Add(ep.GetError(Ctl(f, "ComboBox2")) & "|" & f.Visible)
                         CType(Ctl(f, "RadioButton3"), RadioButton).Checked = True
+                        Ctl(f, "ComboBox2").Text = "5" : Ctl(f, "ComboBox3").Text = ""
                         Click(f, "Button3")
                         marks.Add(ep.GetError(Ctl(f, "ComboBox2")) & "|" & ep.GetError(Ctl(f, "ComboBox3")) & "|" & f.Visible)
                         Click(f, "Button2")
