@@ -35,7 +35,7 @@ Public Class IMGinsert
         End Get
     End Property
 
-    Public Property DefaultOutputImageFolder() As Boolean
+    Public Property DefaultOutputImageFolder() As String
         '---------------------------------------------------
         ' action: Return/Set sDefaultOutputImageFolder
         ' input:  none
@@ -43,10 +43,10 @@ Public Class IMGinsert
         '---------------------------------------------------
         Get
             sDefaultOutputImageFolder = TextBox7.Text
-            Return CBool(sDefaultOutputImageFolder)
+            Return sDefaultOutputImageFolder
         End Get
-        Set(ByVal Value As Boolean)
-            sDefaultOutputImageFolder = CStr(Value)
+        Set(ByVal Value As String)
+            sDefaultOutputImageFolder = Value
             TextBox7.Text = sDefaultOutputImageFolder
         End Set
     End Property
@@ -275,6 +275,7 @@ Public Class IMGinsert
 
             bCancelled = False
             Me.Hide()
+            Exit Sub
         End If
 
         If RadioButton2.Checked = True Then
@@ -330,11 +331,12 @@ Public Class IMGinsert
 
             bCancelled = False
             Me.Hide()
+            Exit Sub
 
         End If
 
-        ' This runs whichever radio button was chosen. The server-folder form is appended after
-        ' any text a branch above added, and the combined string is what GetResults returns. The
+        ' This runs unless a branch above finished a tag (the HTML and remote-server choices). The
+        ' server-folder form is appended, and the combined string is what GetResults returns. The
         ' clipboard keeps only what the branch put there. Here the border attribute is always
         ' written, even when TextBox2 holds 0.
         sHTMLImgTag &= sServerFolder & ParseOutFileName(TextBox4.Text) & """"
@@ -494,6 +496,7 @@ Public Class IMGinsert
             GifToolStripMenuItem.Checked = False
             IcoIconToolStripMenuItem.Checked = False
             PngToolStripMenuItem.Checked = False
+            TifToolStripMenuItem.Checked = False
             WmfToolStripMenuItem.Checked = False
 
             Select Case sFormat
@@ -692,7 +695,7 @@ FTP_Busted:
 
         ' Leaves nFileNameAt one past the last backslash. For "c:\web\img\cat.jpg" the last "\" is
         ' at 11, so nFileNameAt is 12.
-        nFloodgates = 1
+        nFloodgates = 1 : nFileNameAt = 1
         Do
             nFloodgates = InStr(nFloodgates, sLocalFilePath, "\")
             If nFloodgates > 0 Then
@@ -704,7 +707,7 @@ FTP_Busted:
         Loop
 
         ' Length 18 - 12 + 1 = 7 gives "cat.jpg". A path with no backslash leaves nFileNameAt at
-        ' 0, and Mid throws for a start of 0.
+        ' 1, so the whole path is the name.
         sFileName = Mid(sLocalFilePath, nFileNameAt, Len(sLocalFilePath) - nFileNameAt + 1)
 
         ' No separator is added between folder and name, so sImagesDir must already end with "/".
@@ -971,7 +974,7 @@ FTP_Busted:
         Dim LenInput As Short
 
         bMustCopy = False
-        Label4.Text = sMyImageFolder
+        Label8.Text = sMyImageFolder
         ' With width 90 and height 0, FormNewFileName names the file "<name>_90.<ext>" in the
         ' output folder, e.g. "cat_90.jpg".
         NewWidth = 90 : NewHeight = 0
@@ -996,10 +999,10 @@ FTP_Busted:
         ' Same prefix test as in Button30_Click. A rotated file outside the image folder is marked
         ' to be copied when OK is pressed.
         If LCase(Mid(TextBox1.Text, 1, LenInput)) = LCase(sMyImageFolder) Then
-            Label4.Text = "Image file to be used is"
+            Label8.Text = "Image file to be used is"
             bMustCopy = False
         Else
-            Label4.Text = "Image will be copied and used as file"
+            Label8.Text = "Image will be copied and used as file"
             bMustCopy = True
         End If
         TextBox4.Text &= sFYI
@@ -1023,7 +1026,7 @@ FTP_Busted:
         Dim LenInput As Short
 
         bMustCopy = False
-        Label4.Text = sMyImageFolder
+        Label8.Text = sMyImageFolder
         ' Names the output "<name>_180.<ext>".
         NewWidth = 180 : NewHeight = 0
         bRotFlag = True
@@ -1040,10 +1043,10 @@ FTP_Busted:
         LenInput = Len(sMyImageFolder) ' Determine the length of the sMyImageFolder$ folder value that will be used to compare to the current image folder value, Input$
 
         If LCase(Mid(TextBox1.Text, 1, LenInput)) = LCase(sMyImageFolder) Then
-            Label4.Text = "Image file to be used is"
+            Label8.Text = "Image file to be used is"
             bMustCopy = False
         Else
-            Label4.Text = "Image will be copied and used as file"
+            Label8.Text = "Image will be copied and used as file"
             bMustCopy = True
         End If
         TextBox4.Text &= sFYI
@@ -1071,10 +1074,11 @@ FTP_Busted:
 
         ErrorProvider1.SetError(TextBox7, "")
 
-        ' This rotation needs an output folder. Without one, it only marks TextBox7 and does
-        ' nothing else.
+        ' This rotation needs an output folder. Without one, it only marks TextBox7 and resets
+        ' bRotFlag.
         If TextBox7.Text = "" Or TextBox7.Text = vbNullString Then
             ErrorProvider1.SetError(TextBox7, "Required for this action")
+            bRotFlag = False
         Else
             sFYI = Mid(TextBox7.Text, Len(TextBox7.Text), 1)
             If sFYI <> "\" Then
@@ -1099,10 +1103,10 @@ FTP_Busted:
             LenInput = Len(sMyImageFolder) ' Determine the length of the sMyImageFolder$ folder value that will be used to compare to the current image folder value, Input$
 
             If LCase(Mid(TextBox1.Text, 1, LenInput)) = LCase(sMyImageFolder) Then
-                Label4.Text = "Image file to be used is"
+                Label8.Text = "Image file to be used is"
                 bMustCopy = False
             Else
-                Label4.Text = "Image will be copied and used as file"
+                Label8.Text = "Image will be copied and used as file"
                 bMustCopy = True
             End If
             TextBox4.Text &= sFYI
@@ -1647,7 +1651,7 @@ FTP_Busted:
 
         WaterMarkFilePath = TextBox7.Text & WaterMarkFilePath
         WMark = New ImageWatermarkingUtilities
-        WMark.SetMinBorder = CShort(Math.Max(Val(TextBox1.Text), 0))
+        WMark.SetMinBorder = CShort(Math.Max(Val(TextBox2.Text), 0))
         WMark.WaterMarkIt(TextBox1.Text, sWatermarkFilePath, WaterMarkFilePath)
 
         Try
@@ -1683,7 +1687,7 @@ FTP_Busted:
         sDefaultOutputImageFolder = Replace(FolderBrowserDialog1.SelectedPath, "/", "\")
         TextBox7.Text = sDefaultOutputImageFolder
 
-        If Mid(TextBox7.Text, Len(TextBox7.Text), 1) <> "\" Then
+        If TextBox7.Text <> "" AndAlso Mid(TextBox7.Text, Len(TextBox7.Text), 1) <> "\" Then
             TextBox7.Text &= "\"
         End If
 

@@ -180,14 +180,15 @@ Public Class ImageDialogTests
         Dim tag = "<IMG SRC=""" & Dir & "/out/dog.jpg"" border=2 width=""300"" align=right>"
         Assert.Equal(tag, clip)
         Assert.False(d.Cancelled)
-        Assert.StartsWith(tag, d.GetResults)
+        Assert.Equal(tag, d.GetResults)
     End Sub
 
     <Fact>
     Public Sub PathChoicesPutPathsOnClipboard()
-        Dim clip As New List(Of String)
+        Dim clip As New List(Of String), d As IMGinsert = Nothing
         For Each choice In {"RadioButton2", "RadioButton3", "RadioButton4"}
-            Play(NewImgInsert(), Ins(Sub(f)
+            d = NewImgInsert()
+            Play(d, Ins(Sub(f)
                                          Raise(f, "Activated")
                                          Click(f, "Button30")
                                      End Sub), Pick(Dir & "/img/dog.jpg"),
@@ -198,6 +199,7 @@ Public Class ImageDialogTests
                                 End Sub))
         Next
         Assert.Equal({Replace(Dir, "/", "\") & "\img\dog.jpg", Dir & "/out\dog.jpg", "<IMG SRC=""" & Dir & "/img/dog.jpg"">"}, clip)
+        Assert.Equal(clip(2), d.GetResults)
     End Sub
 
     <Fact>
@@ -272,15 +274,39 @@ Public Class ImageDialogTests
     End Sub
 
     <Fact>
-    Public Sub FormatMenuChangesSavedFormat()
-        Dim made = ""
-        Play(NewImgInsert(), Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/pics/cat.jpg"),
+    Public Sub OutputFolderCancelAndRotateWithoutFolder()
+        ' With no output folder: the folder dialog cancelled, then a 270 rotation refused; the next pick names its file alone.
+        Dim d = NewImgInsert(), seen As New List(Of String)
+        d.DefaultOutputImageFolder = ""
+        Play(d, Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/pics/cat.jpg"), Ins(Sub(f) Click(f, "Button6")),
+             W("DialogForm", Sub(fd) fd.Controls.OfType(Of Button)().First(Function(b) b.Text = "Cancel").PerformClick()),
              Ins(Sub(f)
+                     seen.Add(Ctl(f, "TextBox7").Text)
+                     Click(f, "DegreesToolStripMenuItem2")
+                     Click(f, "Button30")
+                 End Sub), Pick(Dir & "/img/dog.jpg"),
+             Ins(Sub(f)
+                     seen.Add(Ctl(f, "TextBox8").Text)
+                     Ctl(f, "TextBox7").Text = Dir & "/out\"
+                     seen.Add(d.DefaultOutputImageFolder)
+                 End Sub))
+        Assert.Equal({"", "dog.jpg", Dir & "/out\"}, seen)
+    End Sub
+
+    <Fact>
+    Public Sub FormatMenuChangesSavedFormat()
+        ' A tif picked before the jpg leaves the jpg's own format.
+        Picture("pics", "cow.tif", 800, 600)
+        Dim made = ""
+        Play(NewImgInsert(), Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/pics/cow.tif"), Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/pics/cat.jpg"),
+             Ins(Sub(f)
+                     Click(f, "MiniToolStripMenuItem")
+                     made = Ctl(f, "TextBox8").Text & " " & Info(Dir & "/out/" & Ctl(f, "TextBox8").Text) & ", "
                      Click(f, "PngToolStripMenuItem")
                      Click(f, "ThumbnailToolStripMenuItem")
-                     made = Ctl(f, "TextBox8").Text & " " & Info(Dir & "/out/" & Ctl(f, "TextBox8").Text)
+                     made &= Ctl(f, "TextBox8").Text & " " & Info(Dir & "/out/" & Ctl(f, "TextBox8").Text)
                  End Sub))
-        Assert.Equal("cat_200x100.png 200x100 Png 0", made)
+        Assert.Equal("cat_150x80.jpg 150x80 Jpeg 0, cat_150x80_200x100.png 200x100 Png 0", made)
     End Sub
 
     <Fact>
@@ -337,6 +363,12 @@ Public Class ImageDialogTests
         Assert.StartsWith("FTP ERROR: Unable to open FTP server at 127.0.0.1", Boxes(1))
         Assert.DoesNotContain("wrong", Boxes(1))
         Assert.Contains("unable to setup an FTP connection", Boxes(2))
+        ' With no image folder the path to upload is the bare name.
+        Boxes.Clear()
+        d = FtpDialog(FtpPass)
+        d.SetImageFolder = ""
+        Play(d, Ins(Sub(f) Click(f, "Button30")), Pick(Dir & "/img/dog.jpg"), Ins(Sub(f) Click(f, "Button52")))
+        Assert.Contains("upload failed", Boxes.Last())
     End Sub
     ' A PicFrameCfg set up as the example does: Initialize, then the frame type.
     Private Shared Function NewFrameCfg(type As Short) As PicFrameCfg
