@@ -30,13 +30,10 @@ namespace Catapult
 
             Application.EnableVisualStyles();
             Application.SetCompatibleTextRenderingDefault(false);
-            int argSize = args.Length;
-            string stringArgs;
             // Only the first argument is read, and any extra arguments are ignored.
-            if (argSize > 0)
+            if (args.Length > 0)
             {
-                stringArgs = args[0];
-                switch (stringArgs)
+                switch (args[0])
                 {
                     case "-w":
                         engine = 0;
@@ -62,12 +59,11 @@ namespace Catapult
                 // With no switch, the engine is chosen from the folder the program is started in.
                 engine = 0;
 
-                string statusMessage = null;
-                statusMessage = Directory.GetCurrentDirectory();
-                ErootFolder = statusMessage;
+                string currentDirectory = Directory.GetCurrentDirectory();
+                ErootFolder = currentDirectory;
                 // This is a plain substring test on the whole path, so any parent folder
                 // containing ".NET" also selects engine 1.
-                if (statusMessage.Contains(@".NET"))
+                if (currentDirectory.Contains(@".NET"))
                 {
                     try{
                     engine = 1;
