@@ -210,8 +210,8 @@ namespace Catapult
             while (File.Exists("report.htm"))
             {
                 Thread.Sleep(2000);
-                Process razzle = Process.Start(@"report.htm");
-                razzle?.Dispose();
+                Process reportProcess = Process.Start(@"report.htm");
+                reportProcess?.Dispose();
                 break;
             }
             // Kill ends the cmd process started above whether or not run.bat has finished.
@@ -235,12 +235,12 @@ namespace Catapult
 
         private void simpleButton4_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\CSharpCommandLineSample";
+            string source = ".\\htmlhelp\\examples\\CSharpCommandLineSample";
             // Reset first. Without it, the relative ".\\htmlhelp\\examples\\..." would resolve
             // against whatever folder the last click moved into, and SetCurrentDirectory would
             // throw DirectoryNotFoundException.
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             // Process.Start with a file name uses shell execute, the .NET Framework default. The
             // name resolves against the current directory set above, and the file opens in
             // whatever program is associated with its extension.
@@ -254,9 +254,9 @@ namespace Catapult
 
         private void simpleButton6_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\ASPNetExample";
+            string source = ".\\htmlhelp\\examples\\ASPNetExample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start("Windward.sln");
 
         }
@@ -265,78 +265,78 @@ namespace Catapult
         {
             // The C++ project files are one level down, in the samples subfolder, while its
             // index.htm (see simpleButton24_Click) sits in the example root.
-            string nee = ".\\htmlhelp\\examples\\CPPCommandLineSample\\samples";
+            string source = ".\\htmlhelp\\examples\\CPPCommandLineSample\\samples";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start("RunReportCPP.vcproj");    
         
         }
 
         private void simpleButton7_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\DotNetCustomFunctionExample";
+            string source = ".\\htmlhelp\\examples\\DotNetCustomFunctionExample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start("WindwardCustomFunctions.sln");        
         }
 
         private void simpleButton8_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\VisualBasicExample";
+            string source = ".\\htmlhelp\\examples\\VisualBasicExample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start(@"Windward VB Example.sln");        
         }
 
         private void simpleButton18_Click(object sender, EventArgs e)
         {
 
-            string nee = ".\\htmlhelp\\examples\\ASPNetExample";
+            string source = ".\\htmlhelp\\examples\\ASPNetExample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             // Passing a directory to Process.Start opens that folder in a File Explorer window.
             Process.Start(Directory.GetCurrentDirectory());          
         }
 
         private void simpleButton19_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\CPPCommandLineSample\\samples";
+            string source = ".\\htmlhelp\\examples\\CPPCommandLineSample\\samples";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start(Directory.GetCurrentDirectory());
 
         }
 
         private void simpleButton20_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\CSharpCommandLineSample";
+            string source = ".\\htmlhelp\\examples\\CSharpCommandLineSample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start(Directory.GetCurrentDirectory());
         }
 
         private void simpleButton21_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\DotNetCustomFunctionExample";
+            string source = ".\\htmlhelp\\examples\\DotNetCustomFunctionExample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start(Directory.GetCurrentDirectory());
 
         }
 
         private void simpleButton9_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\VisualBasicExample";
+            string source = ".\\htmlhelp\\examples\\VisualBasicExample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start(Directory.GetCurrentDirectory());
         }
 
         private void simpleButton25_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\ASPNetExample";
+            string source = ".\\htmlhelp\\examples\\ASPNetExample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             // The readme opens with the default handler for .htm files, resolved against the
             // example folder just entered.
             Process.Start(@"index.htm");
@@ -344,25 +344,25 @@ namespace Catapult
 
         private void simpleButton24_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\CPPCommandLineSample";
+            string source = ".\\htmlhelp\\examples\\CPPCommandLineSample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start(@"index.htm");
         }
 
         private void simpleButton22_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\DotNetCustomFunctionExample";
+            string source = ".\\htmlhelp\\examples\\DotNetCustomFunctionExample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start(@"index.htm");
         }
 
         private void simpleButton26_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\VisualBasicExample";
+            string source = ".\\htmlhelp\\examples\\VisualBasicExample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start(@"index.htm");
         }
 
@@ -381,8 +381,8 @@ namespace Catapult
             while (File.Exists("report.htm"))
             {
                 Thread.Sleep(500);
-                Process razzle = Process.Start(@"report.htm");
-                razzle?.Dispose();
+                Process reportProcess = Process.Start(@"report.htm");
+                reportProcess?.Dispose();
                 break;
             }
             myhandle.Kill();        
@@ -428,9 +428,9 @@ namespace Catapult
 
         private void simpleButton50_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\JavaCommandLineExample";
+            string source = ".\\htmlhelp\\examples\\JavaCommandLineExample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             // .ipr files open with whatever program is associated with them; if none is, shell
             // execute fails for this click.
             Process.Start(@"RunReport.ipr");
@@ -438,57 +438,57 @@ namespace Catapult
 
         private void simpleButton44_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\JavaCommandLineExample";
+            string source = ".\\htmlhelp\\examples\\JavaCommandLineExample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start(Directory.GetCurrentDirectory());
         }
 
         private void simpleButton49_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\JavaCustomFunctionExample";
+            string source = ".\\htmlhelp\\examples\\JavaCustomFunctionExample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start(@"CustomFunctionExample.ipr");
         }
 
         private void simpleButton43_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\JavaCustomFunctionExample";
+            string source = ".\\htmlhelp\\examples\\JavaCustomFunctionExample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start(Directory.GetCurrentDirectory());
         }
 
         private void simpleButton38_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\JavaCustomFunctionExample";
+            string source = ".\\htmlhelp\\examples\\JavaCustomFunctionExample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start(@"index.htm");
         }
 
         private void simpleButton48_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\JavaServletExample";
+            string source = ".\\htmlhelp\\examples\\JavaServletExample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start(@"ServletExample.ipr");
         }
 
         private void simpleButton42_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\JavaServletExample";
+            string source = ".\\htmlhelp\\examples\\JavaServletExample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start(Directory.GetCurrentDirectory());
         }
 
         private void simpleButton37_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\JavaServletExample";
+            string source = ".\\htmlhelp\\examples\\JavaServletExample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start(@"index.html");
         }
 
@@ -496,9 +496,9 @@ namespace Catapult
         {
             // ".\\" after the reset leaves the install root as the current directory.
             // Documentation_Index.htm is opened from there, not from an example folder.
-            string nee = ".\\";
+            string source = ".\\";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start(@"Documentation_Index.htm");
         }
 
@@ -532,8 +532,8 @@ namespace Catapult
                 while (File.Exists("report.htm"))
                 {
                     Thread.Sleep(500);
-                    Process razzle = Process.Start(@"report.htm");
-                    razzle?.Dispose();
+                    Process reportProcess = Process.Start(@"report.htm");
+                    reportProcess?.Dispose();
                     break;
                 }
                 myhandle.Kill();
@@ -549,9 +549,9 @@ namespace Catapult
 
         private void simpleButton39_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\JavaCommandLineExample";
+            string source = ".\\htmlhelp\\examples\\JavaCommandLineExample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start(@"index.htm");
         }
 
@@ -595,8 +595,8 @@ namespace Catapult
                 while (File.Exists("report.htm"))
                 {
                     Thread.Sleep(500);
-                    Process razzle = Process.Start(@"report.htm");
-                    razzle?.Dispose();
+                    Process reportProcess = Process.Start(@"report.htm");
+                    reportProcess?.Dispose();
                     break;
                 }
                 myhandle.Kill();
@@ -616,9 +616,9 @@ namespace Catapult
 
         private void simpleButton23_Click(object sender, EventArgs e)
         {
-            string nee = ".\\htmlhelp\\examples\\CSharpCommandLineSample";
+            string source = ".\\htmlhelp\\examples\\CSharpCommandLineSample";
             Directory.SetCurrentDirectory(path);
-            Directory.SetCurrentDirectory(nee);
+            Directory.SetCurrentDirectory(source);
             Process.Start(@"index.htm");
         }
 
