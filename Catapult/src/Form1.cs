@@ -99,13 +99,13 @@ namespace Catapult
                     xtraTabPage4.PageVisible = false;
                     xtraTabPage5.PageVisible = false;
                     xtraTabPage6.PageVisible = true;   // Links 
-                    ((Control)(xtraTabPage6)).Text = "Links";
+                    xtraTabPage6.Text = "Links";
                     xtraTabPage7.PageVisible = true;   // Read Me First
-                    ((Control)(xtraTabPage7)).Text = "Read Me First";
+                    xtraTabPage7.Text = "Read Me First";
 
                     xtraTabPage8.PageVisible = false;
                     xtraTabPage9.PageVisible = true;   // Utilities
-                    ((Control)(xtraTabPage9)).Text = "Utilities";
+                    xtraTabPage9.Text = "Utilities";
 
                     xtraTabPage10.PageVisible = false;
                     xtraTabPage11.PageVisible = false;
@@ -138,8 +138,7 @@ namespace Catapult
                     break;
             }
 
-            DateTime today = DateTime.Today;
-            string todayDate = today.ToString("M/d/yyyy");       
+            string todayDate = DateTime.Today.ToString("M/d/yyyy");       
 
             // myEngine stays "" for an engine value outside 0 to 2, so the title is then
             // "Catapult" followed by two spaces.
