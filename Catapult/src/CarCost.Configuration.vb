@@ -6,7 +6,7 @@ Partial Public Class CarCost
     ' The configuration file name, "\" & name & ".cfg", joined to Application.StartupPath.
     Private CFGname As String
     ' The parser's pending keyword: set while a value's closing tag has not been read yet.
-    Private a As String
+    Private sPendingKeyword As String
     Private bNewCfg As Boolean = True
 
     Private ReadOnly Property sThisConfiguration() As String
@@ -128,7 +128,7 @@ TheEnd:
 
     ''' <summary>
     ''' Reads one settings line of the form &lt;key&gt;value&lt;/key&gt; and puts the value into the
-    ''' matching control. The field a carries a keyword from one call to the next whenever a line's
+    ''' matching control. The field sPendingKeyword carries a keyword from one call to the next whenever a line's
     ''' closing tag was not matched.
     ''' </summary>
     Private Sub ParseCFGData(ByVal sL As String, _
@@ -146,26 +146,26 @@ TheEnd:
                 ' A blank line is ignored unless a keyword is pending. If one is, that field is
                 ' given a line break.
                 Case "", vbNullString
-                    If a = "" Or a = vbNullString Then Exit Sub
+                    If sPendingKeyword = "" Or sPendingKeyword = vbNullString Then Exit Sub
 
                     sL = vbCrLf                         'sent in line had length zero so we know the target word is...
                     nR = Len(sL)                        'forced to the end of the open-std usage
-                    sU = UCase(a)
+                    sU = UCase(sPendingKeyword)
                     sHolder = ""
                     nZ = Len(sU)
 
                 Case Else
-                    If a <> "" And a <> vbNullString Then
+                    If sPendingKeyword <> "" And sPendingKeyword <> vbNullString Then
                         ' A keyword is still pending from an earlier line, so check whether this
-                        ' line ends with "</keyword>". For a = "71" and "Ford</71>", sHolder is
+                        ' line ends with "</keyword>". For sPendingKeyword = "71" and "Ford</71>", sHolder is
                         ' "</71>", it matches, and sL is cut to "Ford".
-                        sHolder = Mid(sL, Len(sL) - Len(a) - 2)     'this should strip off the </ and the closing >
+                        sHolder = Mid(sL, Len(sL) - Len(sPendingKeyword) - 2)     'this should strip off the </ and the closing >
                         If Mid(sHolder, 1, 2) = "</" Then           'if the first two characters are </ then we're at the *end* of a data block
                             sHolder = Mid(sHolder, 3, Len(sHolder) - 3)
-                            If sHolder = a Then
+                            If sHolder = sPendingKeyword Then
                                 sL = Mid(sL, 1, Len(sL) - Len(sHolder) - 3)
-                                sU = UCase(a)
-                                a = ""
+                                sU = UCase(sPendingKeyword)
+                                sPendingKeyword = ""
                                 nZ = Len(sU)
                                 GoTo TheFinalPart     'This call ends it
                             End If
@@ -175,7 +175,7 @@ TheEnd:
                     ' Worked example for "<14>123</14>": nQ = 4, so sU = "14". sL then becomes
                     ' "123</14>", nR = 5, sV = "/14", and the tag is cut to leave "123".
                     nQ = InStr(sL, ">")                             'this is the beginning place of the data we want so...
-                    If nQ < 0 And (a = "" Or a = vbNullString) Then             'look for a ">"  ...if it's missing then...  
+                    If nQ < 0 And (sPendingKeyword = "" Or sPendingKeyword = vbNullString) Then             'look for a ">"  ...if it's missing then...  
                         MsgBox("CAUTION: your config file is corrupt at line:" & vbCrLf & sHolder, MsgBoxStyle.Critical, "OBDANIA®--Job-1 (1319)")
                     End If
                     ' With no ">" in the line, nQ is 0 and the length passed to Mid is negative.
@@ -185,19 +185,19 @@ TheEnd:
 
                     If Mid(sU, 1, 1) = "/" Then                                              'this is my extra at the end of new elements and is skipped
                         If _
-                            UCase(Mid(sU, 2, Len(nZ - 1))) = UCase(a) _
+                            UCase(Mid(sU, 2, Len(nZ - 1))) = UCase(sPendingKeyword) _
                         Then
-                            sU = a                                              'doc as no slash before the actual closing
-                            a = ""
+                            sU = sPendingKeyword                                              'doc as no slash before the actual closing
+                            sPendingKeyword = ""
                             sL = Mid(sL, 1, Len(sL) - nZ - 2)
                             GoTo TheFinalPart             'tie up some loose strings...
                         End If
                     End If
 
-                    ' Keep the keyword in a, so that if the closing tag is not on this line, the
+                    ' Keep the keyword in sPendingKeyword, so that if the closing tag is not on this line, the
                     ' next call can finish the entry.
-                    a = sU
-                    If a = "BUT" Then bButtons = True : Exit Sub      'they'll be written to the BUTTONS repository later --- after possible negation is set
+                    sPendingKeyword = sU
+                    If sPendingKeyword = "BUT" Then bButtons = True : Exit Sub      'they'll be written to the BUTTONS repository later --- after possible negation is set
                     sL = Mid(sL, nQ + 1, Len(sL) - nQ) 'this puts the ending tag/data into sL
                     ' This is the length of the closing tag "</keyword>", for example 5 for
                     ' "</14>".
@@ -208,7 +208,7 @@ TheEnd:
                     sU = UCase(sU)
                     If sV <> "/" & sU Then
                     Else
-                        a = ""
+                        sPendingKeyword = ""
                         sL = Mid(sL, 1, Len(sL) - nR)  'remove the ending tag from sL
                     End If
             End Select
@@ -261,11 +261,11 @@ TheFinalPart:
                 Case "C1" : CheckBox1.Checked = CBool(sL)
 
                 Case Else       'Trap for wrong info loaded
-                    MsgBox("Caution--your configuration file has an entry for " & a & " that is not valid in this version of the Workshop or is corrupt", MsgBoxStyle.Critical, Me.Text & " (6109)")
+                    MsgBox("Caution--your configuration file has an entry for " & sPendingKeyword & " that is not valid in this version of the Workshop or is corrupt", MsgBoxStyle.Critical, Me.Text & " (6109)")
             End Select
 
         Catch
-            MsgBox("Caution--your configuration file has an entry for " & a & " that is not valid in this version of the Workshop or is corrupt", vbCritical, Me.Text & " (6111)")
+            MsgBox("Caution--your configuration file has an entry for " & sPendingKeyword & " that is not valid in this version of the Workshop or is corrupt", vbCritical, Me.Text & " (6111)")
         End Try
 
     End Sub
