@@ -79,11 +79,11 @@ Partial Public Class CarCost
         Dim nSimple As Integer
         Dim nDefault As Short
         nDefault = 0 : nSimple = 0
-        Dim nZoo As Short
-        Dim nZoo1 As Integer
+        Dim nYears As Short
+        Dim nMiles As Integer
         ' Adding 0.49 before the Short conversion rounds any partial year up: 36 months gives 3,
         ' and 37 gives 4.
-        nZoo = Val(TextBox23.Text) / 12 + 0.49 : nZoo1 = Val(TextBox70.Text) * nZoo
+        nYears = Val(TextBox23.Text) / 12 + 0.49 : nMiles = Val(TextBox70.Text) * nYears
         TextBox29.Visible = True : TextBox30.Visible = True : TextBox34.Visible = True : TextBox35.Visible = True
         Label35.ForeColor = Color.Black
         Label35.Text = "Loan Principle"
@@ -103,7 +103,7 @@ Partial Public Class CarCost
             TextBox43.Text = Val(TextBox43.Text) * (-1)
         End If
         TextBox56.Text = (Val(TextBox27.Text) * 0.5).ToString
-        If nZoo + Val(TextBox28.Text) > 5 Then TextBox56.Text = (Val(TextBox27.Text) * 0.4).ToString
+        If nYears + Val(TextBox28.Text) > 5 Then TextBox56.Text = (Val(TextBox27.Text) * 0.4).ToString
         TextBox57.Text = (Val(TextBox27.Text) - Val(TextBox56.Text)).ToString
         ' TextBox42 is applied first, capped at TextBox27. TextBox41 then covers at most the
         ' remainder. For example, 10000, 8000 and 5000 give 8000 and 2000.
@@ -123,24 +123,24 @@ Partial Public Class CarCost
             TextBox66.Text = "0.00"
         End If
         TextBox65.Text = TextBox40.Text
-        TextBox64.Text = (Val(TextBox20.Text) * Val(TextBox27.Text) * 0.01) * (nZoo - 1)
+        TextBox64.Text = (Val(TextBox20.Text) * Val(TextBox27.Text) * 0.01) * (nYears - 1)
         TextBox63.Text = (Val(TextBox64.Text) + Val(TextBox39.Text)).ToString
-        TextBox62.Text = ((nZoo - 1) * Val(TextBox31.Text)).ToString
+        TextBox62.Text = ((nYears - 1) * Val(TextBox31.Text)).ToString
         TextBox61.Text = (Val(TextBox31.Text) + Val(TextBox62.Text)).ToString
         TextBox59.Text = TextBox34.Text
-        ' Maintenance is 4% a year when nZoo plus TextBox28 exceeds 6, otherwise 3%. For example,
+        ' Maintenance is 4% a year when nYears plus TextBox28 exceeds 6, otherwise 3%. For example,
         ' 3 years on 10000 at 3% gives 900.
-        If nZoo + Val(TextBox28.Text) > 6 Then
-            TextBox58.Text = (nZoo * 0.04 * Val(TextBox27.Text)).ToString
+        If nYears + Val(TextBox28.Text) > 6 Then
+            TextBox58.Text = (nYears * 0.04 * Val(TextBox27.Text)).ToString
             Label50.Text = "4%/year avg. estimated mntce"
         Else
-            TextBox58.Text = (nZoo * 0.03 * Val(TextBox27.Text)).ToString
+            TextBox58.Text = (nYears * 0.03 * Val(TextBox27.Text)).ToString
             Label50.Text = "3%/year avg. estimated mntce"
         End If
         TextBox59.Text = TextBox34.Text
         If TextBox59.Text = "" Or TextBox59.Text = Nothing Then TextBox59.Text = "0.00"
         ' A blank or zero TextBox75 counts no fuel.
-        If Val(TextBox75.Text) > 0 Then nInte = (nZoo1 / Val(TextBox75.Text)) * Val(TextBox53.Text) Else nInte = 0
+        If Val(TextBox75.Text) > 0 Then nInte = (nMiles / Val(TextBox75.Text)) * Val(TextBox53.Text) Else nInte = 0
 
         TextBox74.Text = CInt(nInte).ToString
         TextBox69.Text = (Val(TextBox57.Text) + Val(TextBox67.Text) + Val(TextBox66.Text) + Val(TextBox65.Text) + _
@@ -231,11 +231,11 @@ Partial Public Class CarCost
     Private Sub BigPurchaseCalcs()
         Dim nInte As Double
         Dim nDefault As Short
-        Dim nSimple, nZoo1 As Integer
-        Dim nZoo As Short
+        Dim nSimple, nMiles As Integer
+        Dim nYears As Short
         nDefault = 0 : nSimple = 0
         ' Same year count as MinVehicleCalcs: 36 months gives 3, and 37 gives 4.
-        nZoo = Val(TextBox23.Text) / 12 + 0.49 : nZoo1 = Val(TextBox70.Text) * nZoo
+        nYears = Val(TextBox23.Text) / 12 + 0.49 : nMiles = Val(TextBox70.Text) * nYears
         nInte = Val(TextBox32.Text) * (Val(TextBox7.Text) * 0.01) : TextBox37.Text = CInt(nInte).ToString
         nInte = Val(TextBox32.Text) - Val(TextBox21.Text) - Val(TextBox22.Text) + Val(TextBox37.Text) + Val(TextBox39.Text) + Val(TextBox36.Text)
 
@@ -254,8 +254,8 @@ Partial Public Class CarCost
             Label25.Text = "Amount you keep"
             Label25.ForeColor = Color.Red
         End If
-        ' A nZoo of 1 to 5 picks that year's value; more years take the oldest, TextBox6.
-        Select Case (nZoo - 1)
+        ' A nYears of 1 to 5 picks that year's value; more years take the oldest, TextBox6.
+        Select Case (nYears - 1)
             Case 0 : TextBox44.Text = TextBox2.Text
             Case 1 : TextBox44.Text = TextBox3.Text
             Case 2 : TextBox44.Text = TextBox4.Text
@@ -284,26 +284,26 @@ Partial Public Class CarCost
         TextBox37.Text = CInt(Val(TextBox32.Text) * Val(TextBox7.Text)) * 0.01
         TextBox48.Text = TextBox37.Text
 
-        TextBox49.Text = CInt(Val(TextBox32.Text) * Val(TextBox20.Text) * (nZoo - 1)) * 0.01
+        TextBox49.Text = CInt(Val(TextBox32.Text) * Val(TextBox20.Text) * (nYears - 1)) * 0.01
         TextBox50.Text = (Val(TextBox49.Text) + Val(TextBox38.Text)).ToString
 
-        ' Running total of TextBox15 through TextBox19, one per year after the first. If nZoo - 1
+        ' Running total of TextBox15 through TextBox19, one per year after the first. If nYears - 1
         ' is 0, there is no year after the first and TextBox51 is 0.
-        If nZoo - 1 >= 1 Then TextBox51.Text = TextBox15.Text Else TextBox51.Text = "0"
-        If nZoo - 1 >= 2 Then TextBox51.Text = (Val(TextBox15.Text) + Val(TextBox16.Text)).ToString
-        If nZoo - 1 >= 3 Then TextBox51.Text = (Val(TextBox51.Text) + Val(TextBox17.Text)).ToString
-        If nZoo - 1 >= 4 Then TextBox51.Text = (Val(TextBox51.Text) + Val(TextBox18.Text)).ToString
-        If nZoo - 1 >= 5 Then TextBox51.Text = (Val(TextBox51.Text) + Val(TextBox19.Text)).ToString
+        If nYears - 1 >= 1 Then TextBox51.Text = TextBox15.Text Else TextBox51.Text = "0"
+        If nYears - 1 >= 2 Then TextBox51.Text = (Val(TextBox15.Text) + Val(TextBox16.Text)).ToString
+        If nYears - 1 >= 3 Then TextBox51.Text = (Val(TextBox51.Text) + Val(TextBox17.Text)).ToString
+        If nYears - 1 >= 4 Then TextBox51.Text = (Val(TextBox51.Text) + Val(TextBox18.Text)).ToString
+        If nYears - 1 >= 5 Then TextBox51.Text = (Val(TextBox51.Text) + Val(TextBox19.Text)).ToString
 
         TextBox52.Text = (Val(TextBox51.Text) + Val(TextBox36.Text)).ToString
 
         Label45.Text = "1% Mntce/Year"
 
-        TextBox55.Text = (Val(TextBox32.Text) * 0.01) * nZoo
+        TextBox55.Text = (Val(TextBox32.Text) * 0.01) * nYears
 
         TextBox54.Text = TextBox26.Text
         ' A blank or zero TextBox72 counts no fuel.
-        If Val(TextBox72.Text) > 0 Then nInte = (nZoo1 / Val(TextBox72.Text)) * Val(TextBox53.Text) Else nInte = 0
+        If Val(TextBox72.Text) > 0 Then nInte = (nMiles / Val(TextBox72.Text)) * Val(TextBox53.Text) Else nInte = 0
 
         TextBox73.Text = CInt(nInte).ToString
 
