@@ -192,12 +192,9 @@ Partial Public Class CarCost
     End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
 
-        Dim nSimple As Short
-        nSimple = 0
-        ' MsgBoxResult.Yes and DialogResult.Yes share the value 6, so this comparison matches a
-        ' Yes answer.
-        nSimple = MsgBox("Save this configuration?", MsgBoxStyle.YesNo, Text)
-        If nSimple = Windows.Forms.DialogResult.Yes Then SaveThisConfigurationToolStripMenuItem.PerformClick()
+        Dim iResponse As Short
+        iResponse = MsgBox("Save this configuration?", MsgBoxStyle.YesNo, Text)
+        If iResponse = vbYes Then SaveThisConfigurationToolStripMenuItem.PerformClick()
         ' The calculation routines only hide these controls, so each run first makes them visible
         ' again.
         TextBox23.Visible = True : TextBox24.Visible = True : TextBox25.Visible = True : TextBox26.Visible = True
