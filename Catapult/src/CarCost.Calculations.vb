@@ -76,9 +76,9 @@ Partial Public Class CarCost
     End Sub
     Private Sub MinVehicleCalcs()
         Dim nInte As Double
-        Dim nSimple As Integer
+        Dim nMonths As Integer
         Dim nDefault As Short
-        nDefault = 0 : nSimple = 0
+        nDefault = 0 : nMonths = 0
         Dim nYears As Short
         Dim nMiles As Integer
         ' Adding 0.49 before the Short conversion rounds any partial year up: 36 months gives 3,
@@ -145,7 +145,7 @@ Partial Public Class CarCost
         TextBox74.Text = CInt(nInte).ToString
         TextBox69.Text = (Val(TextBox57.Text) + Val(TextBox67.Text) + Val(TextBox66.Text) + Val(TextBox65.Text) + _
         Val(TextBox63.Text) + Val(TextBox61.Text) + Val(TextBox58.Text) + Val(TextBox59.Text) + Val(TextBox74.Text)).ToString
-        nSimple = Val(TextBox23.Text) : Label56.Text = "Total estimated cost to drive this car " & nSimple.ToString & " months"
+        nMonths = Val(TextBox23.Text) : Label56.Text = "Total estimated cost to drive this car " & nMonths.ToString & " months"
     End Sub
 
     ''' <summary>
@@ -228,9 +228,9 @@ Partial Public Class CarCost
     Private Sub BigPurchaseCalcs()
         Dim nInte As Double
         Dim nDefault As Short
-        Dim nSimple, nMiles As Integer
+        Dim nMonths, nMiles As Integer
         Dim nYears As Short
-        nDefault = 0 : nSimple = 0
+        nDefault = 0 : nMonths = 0
         ' Same year count as MinVehicleCalcs: 36 months gives 3, and 37 gives 4.
         nYears = Val(TextBox23.Text) / 12 + 0.49 : nMiles = Val(TextBox70.Text) * nYears
         nInte = Val(TextBox32.Text) * (Val(TextBox7.Text) * 0.01) : TextBox37.Text = CInt(nInte).ToString
@@ -304,7 +304,7 @@ Partial Public Class CarCost
 
         TextBox73.Text = CInt(nInte).ToString
 
-        nSimple = Val(TextBox23.Text) : Label55.Text = "Total estimated cost to drive this car " & nSimple.ToString & " months"
+        nMonths = Val(TextBox23.Text) : Label55.Text = "Total estimated cost to drive this car " & nMonths.ToString & " months"
         TextBox68.Text = CInt(Val(TextBox45.Text) + Val(TextBox46.Text) + Val(TextBox47.Text) + Val(TextBox48.Text) + Val(TextBox50.Text) + Val(TextBox52.Text) + Val(TextBox55.Text) + Val(TextBox54.Text) + Val(TextBox73.Text)).ToString
     End Sub
 
