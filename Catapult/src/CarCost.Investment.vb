@@ -27,8 +27,8 @@ Partial Public Class CarCost
 
     Private Sub InvestmentWork()
         'calculate Investment amount
-        Dim t0, t1, t2, rate, taxbase, taxadd, rFlt As Double
-        Dim x, fullMos, halfMos As Short
+        Dim t0, t1, t2, rate, monthlyAdd, balance, rFlt As Double
+        Dim monthsTo65, fullMos, years As Short
         Dim longt, longx As Short
         'put check for no investment
         If CheckBox1.Checked = False Then Exit Sub
@@ -36,11 +36,11 @@ Partial Public Class CarCost
         fullMos = Val(TextBox23.Text)
         ' This is the period in whole years. CInt rounds halves to even, so 18 months gives 2 and
         ' 30 months also gives 2.
-        halfMos = CInt((Val(TextBox23.Text)) / 12)
+        years = CInt((Val(TextBox23.Text)) / 12)
 
         t0 = 0
-        taxbase = Val(TextBox25.Text) - Val(TextBox35.Text)
-        taxadd = 0
+        monthlyAdd = Val(TextBox25.Text) - Val(TextBox35.Text)
+        balance = 0
         rate = 0.01
         t1 = 0
         rFlt = Val(TextBox32.Text) - Val(TextBox27.Text)
@@ -59,16 +59,16 @@ Partial Public Class CarCost
             End If
         End If
         TextBox76.Text = GARRALIN001.DecimalToMoney(t0)
-        taxadd = t0
+        balance = t0
 
         'add total monthly additional costs
-        taxbase = taxbase + (Val(TextBox50.Text) - Val(TextBox63.Text)) / fullMos 'insurance
+        monthlyAdd = monthlyAdd + (Val(TextBox50.Text) - Val(TextBox63.Text)) / fullMos 'insurance
         ' A zero period makes these divisions give Infinity or NaN, not an error.
-        taxbase = taxbase + (Val(TextBox52.Text) - Val(TextBox61.Text)) / fullMos 'maint MOT New
-        taxbase = taxbase + (Val(TextBox55.Text) - Val(TextBox58.Text)) / fullMos 'maint serv fix New
-        taxbase = taxbase + (Val(TextBox73.Text) - Val(TextBox74.Text)) / fullMos 'maint fees New
+        monthlyAdd = monthlyAdd + (Val(TextBox52.Text) - Val(TextBox61.Text)) / fullMos 'maint MOT New
+        monthlyAdd = monthlyAdd + (Val(TextBox55.Text) - Val(TextBox58.Text)) / fullMos 'maint serv fix New
+        monthlyAdd = monthlyAdd + (Val(TextBox73.Text) - Val(TextBox74.Text)) / fullMos 'maint fees New
         Label66.Text = "Monthly addition for " + fullMos.ToString + " months"
-        TextBox77.Text = GARRALIN001.DecimalToMoney(taxbase)
+        TextBox77.Text = GARRALIN001.DecimalToMoney(monthlyAdd)
 
         'add monthly amount with interest each month
         longt = 1
@@ -79,35 +79,35 @@ Partial Public Class CarCost
             ' Interest is applied to last month's balance before this month's addition, so an
             ' addition earns nothing in its own month. For example, 1000 and 100 a month give 1110
             ' after month 1.
-            taxadd = (taxadd * (1 + rate)) + taxbase
+            balance = (balance * (1 + rate)) + monthlyAdd
         Next i
-        t1 = taxadd
+        t1 = balance
         Label68.Text = "Amount you'll have after " + CStr(fullMos) + " months"
         TextBox78.Text = GARRALIN001.DecimalToMoney(t1)
 
         ' These are the months left from the end of the period to age 65. For example, age 30 with
         ' 36 months gives (65-30-3)*12 = 384. Values past the Short range throw on assignment.
-        x = ((65 - Val(TextBox60.Text) - halfMos) * 12)
-        If x <= 0 Then
-            Label69.Text = "Amount you'll have at age " + (Val(TextBox60.Text) + halfMos).ToString
+        monthsTo65 = ((65 - Val(TextBox60.Text) - years) * 12)
+        If monthsTo65 <= 0 Then
+            Label69.Text = "Amount you'll have at age " + (Val(TextBox60.Text) + years).ToString
             TextBox79.Text = TextBox78.Text
         Else
             longt = 1
-            longx = x
+            longx = monthsTo65
 
             For i = longt To longx
                 ' After the period no more additions are made, so the balance only compounds.
-                taxadd = taxadd * (1 + rate)
+                balance = balance * (1 + rate)
             Next i
             'this would be for retirement
             Label69.Text = "Amount you'll have at age 65"
-            TextBox79.Text = GARRALIN001.DecimalToMoney(taxadd)
+            TextBox79.Text = GARRALIN001.DecimalToMoney(balance)
         End If
         'total purchase price
         Label70.Text = "True cost to drive the " + TextBox71.Text
 
-        ' taxadd holds the age-65 value when x > 0, otherwise the value at the end of the period.
-        t2 = taxadd + Val(TextBox68.Text)
+        ' balance holds the age-65 value when monthsTo65 > 0, otherwise the value at the end of the period.
+        t2 = balance + Val(TextBox68.Text)
         TextBox80.Text = GARRALIN001.DecimalToMoney(t2)
 
     End Sub
