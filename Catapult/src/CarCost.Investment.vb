@@ -27,7 +27,7 @@ Partial Public Class CarCost
 
     Private Sub InvestmentWork()
         'calculate Investment amount
-        Dim t0, t1, t2, rate, monthlyAdd, balance, rFlt As Double
+        Dim t0, rate, monthlyAdd, balance, rFlt As Double
         Dim monthsTo65, fullMos, years As Short
         Dim longt, longx As Short
         'put check for no investment
@@ -42,7 +42,6 @@ Partial Public Class CarCost
         monthlyAdd = Val(TextBox25.Text) - Val(TextBox35.Text)
         balance = 0
         rate = 0.01
-        t1 = 0
         rFlt = Val(TextBox32.Text) - Val(TextBox27.Text)
 
         ' The captions must match "Amount you keep" exactly; any other caption counts as not kept.
@@ -81,9 +80,8 @@ Partial Public Class CarCost
             ' after month 1.
             balance = (balance * (1 + rate)) + monthlyAdd
         Next i
-        t1 = balance
         Label68.Text = "Amount you'll have after " + CStr(fullMos) + " months"
-        TextBox78.Text = GARRALIN001.DecimalToMoney(t1)
+        TextBox78.Text = GARRALIN001.DecimalToMoney(balance)
 
         ' These are the months left from the end of the period to age 65. For example, age 30 with
         ' 36 months gives (65-30-3)*12 = 384. Values past the Short range throw on assignment.
@@ -107,8 +105,7 @@ Partial Public Class CarCost
         Label70.Text = "True cost to drive the " + TextBox71.Text
 
         ' balance holds the age-65 value when monthsTo65 > 0, otherwise the value at the end of the period.
-        t2 = balance + Val(TextBox68.Text)
-        TextBox80.Text = GARRALIN001.DecimalToMoney(t2)
+        TextBox80.Text = GARRALIN001.DecimalToMoney(balance + Val(TextBox68.Text))
 
     End Sub
 
