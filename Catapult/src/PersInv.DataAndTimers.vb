@@ -3,7 +3,7 @@ Partial Public Class PersInv
     Inherits System.Windows.Forms.Form
 
     Private bAddFlag, bChangeFlag, bDelFlag, bDoWriteOnExit, bWalletItemsOnly As Boolean
-    Private nCounter, nEvada As Integer
+    Private nCounter, nNextSearchRow As Integer
     Private nFormTop, nFormLeft, nFormWidth, nFormHeight As Integer
     Private sDataFileExt, sMainUserID, sReadFileNameExt, sThisNetworkPath As String
 

@@ -441,8 +441,8 @@ SkipAll:
                 If nCh > 0 Then ' YES
                     ' got it
                     nSearch = n ' this starts the ongoing pointer emulation
-                    ' Button8 resumes its scan from nEvada, the list row after this one.
-                    nEvada = myInt + 1
+                    ' Button8 resumes its scan from nNextSearchRow, the list row after this one.
+                    nNextSearchRow = myInt + 1
                     TextBox10.Text = sIDPdata(0, n)
                     TextBox9.Text = sIDPdata(1, n)
                     TextBox8.Text = sIDPdata(2, n)
@@ -676,17 +676,17 @@ Cancelled:
         sValue = LCase(TextBox1.Text) ' coerce their text to lowercase for string testing
         nInt = 0
 
-        ' nEvada past the last row means an earlier scan already reached the end.
-        If nEvada > ListBox1.Items.Count - 1 Then
+        ' nNextSearchRow past the last row means an earlier scan already reached the end.
+        If nNextSearchRow > ListBox1.Items.Count - 1 Then
             ' we already tried, failed
             GoTo GotNoNext
         End If
-        ' nEvada is both the start row and, on a hit, advanced past the found row at GotNext. For
+        ' nNextSearchRow is both the start row and, on a hit, advanced past the found row at GotNext. For
         ' example, a hit on list row 3 makes the next click start at row 4.
-        For myInt = nEvada To ListBox1.Items.Count - 1
+        For myInt = nNextSearchRow To ListBox1.Items.Count - 1
             ' to listbox index into sidpdata
             n = FindIndex(myInt)
-            nEvada = myInt
+            nNextSearchRow = myInt
             For i = 0 To 8
                 nCh = InStr(LCase(sIDPdata(i, n)), sValue)
                 If nCh > 0 Then
@@ -748,7 +748,7 @@ GotNoNext:
         Exit Sub
 
 GotNext:
-        nEvada = nEvada + 1
+        nNextSearchRow = nNextSearchRow + 1
     End Sub
     ''' <summary>
     ''' Returns the first slot whose key equals the text of list row nLBI, or -1 when no slot holds
