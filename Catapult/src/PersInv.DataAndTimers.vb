@@ -12,8 +12,8 @@ Partial Public Class PersInv
         sDataFileExt = ".cfg"
         sMainUserID = System.Environment.UserName
         sReadFileNameExt = sMainUserID & sDataFileExt
-        sPartialDelay = 60 ' seconds, until the data file says otherwise
-        sWholeDelay = 300
+        nPartialDelay = 60 ' seconds, until the data file says otherwise
+        nWholeDelay = 300
         System.IO.Directory.CreateDirectory(Application.StartupPath & "/InsPics")
         ReadData()
         ResetStartTimer2()
@@ -50,18 +50,18 @@ Partial Public Class PersInv
     End Sub
 
     Private Sub ResetStartTimer1()
-        ' item display timeout, sPartialDelay seconds (0: none)
+        ' item display timeout, nPartialDelay seconds (0: none)
         Timer1.Stop()
-        If sPartialDelay < 1 Then Exit Sub
-        Timer1.Interval = sPartialDelay * 1000
+        If nPartialDelay < 1 Then Exit Sub
+        Timer1.Interval = nPartialDelay * 1000
         Timer1.Start()
     End Sub
 
     Private Sub ResetStartTimer2()
-        ' page display timeout, sWholeDelay seconds (0: none)
+        ' page display timeout, nWholeDelay seconds (0: none)
         Timer2.Stop()
-        If sWholeDelay < 1 Then Exit Sub
-        Timer2.Interval = sWholeDelay * 1000
+        If nWholeDelay < 1 Then Exit Sub
+        Timer2.Interval = nWholeDelay * 1000
         Timer2.Start()
     End Sub
 
@@ -120,8 +120,8 @@ Partial Public Class PersInv
             Print(1, "<PersInv>" & vbCrLf)
             Print(1, "<Share>" & sSharePath & "</Share>" & vbCrLf)
             Print(1, "<Backup>" & sBUPath & "</Backup>" & vbCrLf)
-            Print(1, "<Item>" & sPartialDelay & "</Item>" & vbCrLf)
-            Print(1, "<Page>" & sWholeDelay & "</Page>" & vbCrLf)
+            Print(1, "<Item>" & nPartialDelay & "</Item>" & vbCrLf)
+            Print(1, "<Page>" & nWholeDelay & "</Page>" & vbCrLf)
             Print(1, "<Shared>" & bUseSharedCfg.ToString & "</Shared>" & vbCrLf)
             Print(1, "<CopyHere>" & CopyPicturehereToolStripMenuItem.Checked.ToString & "</CopyHere>" & vbCrLf)
             Print(1, "<CopyShare>" & CopyPicturesToSharePathToolStripMenuItem.Checked.ToString & "</CopyShare>" & vbCrLf)
@@ -166,8 +166,8 @@ Partial Public Class PersInv
                     Select Case sTag
                         Case "Share" : sSharePath = sVal
                         Case "Backup" : sBUPath = sVal
-                        Case "Item" : sPartialDelay = CInt(sVal)
-                        Case "Page" : sWholeDelay = CInt(sVal)
+                        Case "Item" : nPartialDelay = CInt(sVal)
+                        Case "Page" : nWholeDelay = CInt(sVal)
                         Case "Shared" : bUseSharedCfg = CBool(sVal)
                         Case "CopyHere" : CopyPicturehereToolStripMenuItem.Checked = CBool(sVal)
                         Case "CopyShare" : CopyPicturesToSharePathToolStripMenuItem.Checked = CBool(sVal)

@@ -2,8 +2,8 @@ Namespace Catapult
 Partial Public Class PersInv
     Inherits System.Windows.Forms.Form
 
-    Private sWholeDelay As Integer
-    Private sPartialDelay As Integer
+    Private nWholeDelay As Integer
+    Private nPartialDelay As Integer
     Private sIDPdata(,) As String
     Private sSharePath As String
     Private sBUPath As String
@@ -37,13 +37,13 @@ Partial Public Class PersInv
         ' The flag chooses which delay the shared text box sets. Val reads text that is not a
         ' number, or nothing, as 0: no timeout.
         If bMultiPurposeFlag = True Then
-            sWholeDelay = CInt(Val(TextBox12.Text))
+            nWholeDelay = CInt(Val(TextBox12.Text))
         Else
-            sPartialDelay = CInt(Val(TextBox12.Text))
+            nPartialDelay = CInt(Val(TextBox12.Text))
         End If
         ' Keeps the whole delay at least as long as the partial delay, e.g. partial 30 and whole
         ' 20 makes whole 30.
-        If Val(sPartialDelay) > Val(sWholeDelay) Then sWholeDelay = sPartialDelay
+        If Val(nPartialDelay) > Val(nWholeDelay) Then nWholeDelay = nPartialDelay
         Label16.Visible = False
         TextBox12.Visible = False
         Button9.Visible = False

@@ -792,7 +792,7 @@ GotNext:
         ' on short screen apps (PersInv items or pictures) this ititem is a resource safeguard
         ' to keep objects from hanging on too long -- light them for th amount of time specified here.
 
-        TextBox12.Text = sPartialDelay.ToString
+        TextBox12.Text = nPartialDelay.ToString
         ' The same label, text box and Button9 serve both time settings, placed at the height of
         ' TextBox5.
         Label16.Top = TextBox5.Top
@@ -806,8 +806,8 @@ GotNext:
         Label16.Visible = True
         TextBox12.Visible = True
         Button9.Visible = True
-        ' False marks the shared editor as holding the item time (sPartialDelay); the page-time
-        ' menu sets it True for sWholeDelay.
+        ' False marks the shared editor as holding the item time (nPartialDelay); the page-time
+        ' menu sets it True for nWholeDelay.
         bMultiPurposeFlag = False
 
     End Sub
@@ -817,7 +817,7 @@ GotNext:
         ' to keep objects from hanging on too long -- the maximum # of seconds to display our object(s) before
         ' timing out and re-displaying the PersInv page.
 
-        TextBox12.Text = sWholeDelay.ToString
+        TextBox12.Text = nWholeDelay.ToString
         Label16.Top = TextBox5.Top
         Label16.Left = GroupBox1.Left
         Label16.Text = "Max page display time"
