@@ -115,7 +115,6 @@ Partial Public Class PersInv
 
     Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button12.Click
         bKeepIt = True
-        Dim sImagePath As String = ""
         If TextBox6.Text <> "" And TextBox6.Text <> Nothing Then
             OpenFileDialog1.FileName = TextBox6.Text
         End If
@@ -126,8 +125,7 @@ Partial Public Class PersInv
             ' The dialog result is not checked. After Cancel, FileName still holds the path set
             ' above, so the box keeps it.
             OpenFileDialog1.ShowDialog()
-            sImagePath = OpenFileDialog1.FileName
-            TextBox6.Text = sImagePath
+            TextBox6.Text = OpenFileDialog1.FileName
         Catch
             ' bKeepIt is reset only at the end, so this early exit leaves it True.
             Exit Sub
@@ -139,7 +137,6 @@ Partial Public Class PersInv
 
     Private Sub Button13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button13.Click
         bKeepIt = True
-        Dim sImagePath As String = ""
         If TextBox4.Text <> "" And TextBox4.Text <> Nothing Then
             OpenFileDialog1.FileName = TextBox4.Text
         End If
@@ -148,8 +145,7 @@ Partial Public Class PersInv
         OpenFileDialog1.CheckFileExists = True
         Try
             OpenFileDialog1.ShowDialog()
-            sImagePath = OpenFileDialog1.FileName
-            TextBox4.Text = sImagePath
+            TextBox4.Text = OpenFileDialog1.FileName
         Catch
             Exit Sub
         End Try
@@ -408,8 +404,7 @@ Partial Public Class PersInv
         Dim iLen As Short
         Dim sFname As String = ParseOutFileName(sinput)
         iLen = Len(sFname)
-        Dim sPath As String = Mid(sinput, 1, Len(sinput) - iLen)
-        Return sPath
+        Return Mid(sinput, 1, Len(sinput) - iLen)
     End Function
 
     ''' <summary>
@@ -426,8 +421,7 @@ Partial Public Class PersInv
             j = i
             i += 1
         Loop
-        Dim s As String = Mid$(sInput, j + 1, Len(sInput) - j)
-        Return s
+        Return Mid$(sInput, j + 1, Len(sInput) - j)
     End Function
     ''' <summary>
     ''' Returns the text from the last dot to the end, lowercased and with the dot, e.g.
@@ -444,8 +438,7 @@ Label1:
         j = i + 1
         i = InStr(j, sinput, ".")
         If i > 0 Then GoTo Label1
-        Dim s As String = LCase(Mid(sinput, j - 1, Len(sinput) - j + 2))
-        Return s
+        Return LCase(Mid(sinput, j - 1, Len(sinput) - j + 2))
     End Function
 
 End Class
