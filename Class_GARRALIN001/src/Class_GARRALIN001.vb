@@ -123,7 +123,7 @@ badchar:
 			If NumberCheck(sHold) Then
 				SSNoEdit = True
 			Else
-				lLocal = MsgBox("Social Security number" & sInstr & " appears to be invalid--fix and try again", 48, "ERROR!")
+				lLocal = MsgBox("Social Security number" & sInstr & " appears to be invalid--fix and try again", MsgBoxStyle.Exclamation, "ERROR!")
 			End If
 		Else
 			If Len(sInstr) = "9" Then
@@ -132,10 +132,10 @@ badchar:
 					sInstr = sHold
 					SSNoEdit = True
 				Else
-					lLocal = MsgBox("Social Security number " & sInstr & " appears to be invalid--fix and try again", 48, "ERROR!")
+					lLocal = MsgBox("Social Security number " & sInstr & " appears to be invalid--fix and try again", MsgBoxStyle.Exclamation, "ERROR!")
 				End If
 			Else
-				lLocal = MsgBox("Social Security number " & sInstr & " appears to be invalid--fix and try again", 48, "ERROR!")
+				lLocal = MsgBox("Social Security number " & sInstr & " appears to be invalid--fix and try again", MsgBoxStyle.Exclamation, "ERROR!")
 			End If
 		End If
 	End Function
@@ -149,11 +149,11 @@ badchar:
 		EMailValidates = False
 		atpos = InStr(sInstr, "@")
 		If atpos <= 2 Then
-			lLocal = MsgBox("The email address you have given appears invalid. Fix it and try again.", 48, "ERROR!")
+			lLocal = MsgBox("The email address you have given appears invalid. Fix it and try again.", MsgBoxStyle.Exclamation, "ERROR!")
 		Else
 			dotpos = InStr(atpos, sInstr, ".")
 			If dotpos <= 0 Then
-				lLocal = MsgBox("The email address you have given is invalid. Fix it and try again.", 48, "ERROR!")
+				lLocal = MsgBox("The email address you have given is invalid. Fix it and try again.", MsgBoxStyle.Exclamation, "ERROR!")
 			Else
 				EMailValidates = True
 			End If
@@ -168,12 +168,12 @@ badchar:
 	Public Function PhoneNumberCheck(ByRef sInstr As Object) As Boolean
 		PhoneNumberCheck = False
 		If NumberCheckM(sInstr) = False Then
-			lLocal = MsgBox("The telephone number " & sInstr & " is invalid--fix and try again.", 48, "ERROR!")
+			lLocal = MsgBox("The telephone number " & sInstr & " is invalid--fix and try again.", MsgBoxStyle.Exclamation, "ERROR!")
 			Exit Function
 		End If
 		If Len(sInstr) = 7 Or Len(sInstr) = 10 Then
 			If Not NumberCheck(sInstr) Then
-				lLocal = MsgBox("The telephone number " & sInstr & " is invalid--fix and try again.", 48, "ERROR!")
+				lLocal = MsgBox("The telephone number " & sInstr & " is invalid--fix and try again.", MsgBoxStyle.Exclamation, "ERROR!")
 				Exit Function
 			End If
 		ElseIf Len(sInstr) = 8 Or Len(sInstr) = 12 Then 
