@@ -209,7 +209,7 @@ badchar:
 	''' their case.
 	''' </summary>
 	Public Sub CapFirstLetter(ByRef sInstring As String)
-		Dim bFirstLetter, bIsAlphabetic, bIsNumeric, bDoNothing As Boolean
+		Dim bFirstLetter, bIsLowerCase, bIsNumeric, bIsUpperCase As Boolean
 		Dim sStr As String
 		Dim nLen As Long
 		Dim nIndex As Long
@@ -217,10 +217,10 @@ badchar:
 		bFirstLetter = True
 		For nIndex = 1 To nLen
 			sStr = Mid(sInstring, nIndex, 1)
-			bDoNothing = (sStr >= "A" And sStr <= "Z")
-			bIsAlphabetic = (sStr >= "a" And sStr <= "z")
+			bIsUpperCase = (sStr >= "A" And sStr <= "Z")
+			bIsLowerCase = (sStr >= "a" And sStr <= "z")
 			bIsNumeric = (sStr >= "0" And sStr <= "9")
-			If (bDoNothing Or bIsAlphabetic Or bIsNumeric) = False Then
+			If (bIsUpperCase Or bIsLowerCase Or bIsNumeric) = False Then
 				bFirstLetter = True
 			Else
 				If bFirstLetter Then Mid(sInstring, nIndex, 1) = UCase(sStr)
@@ -467,7 +467,7 @@ badchar:
 		Dim GroupsOfThree(3) As String
 		Dim sHold1 As String
 		Dim LaneNumber As Integer
-		Dim sNotUsed As Integer
+		Dim nGroupOf3 As Integer
 		
 		dHold = Math.Abs(checkamount)
 		
@@ -515,11 +515,11 @@ ContinueOn:
 			
 			For LaneNumber = 3 To 1 Step -1
 				If HundThous(LaneNumber) <= 0 Then GoTo NextLane
-				sNotUsed = HundThous(LaneNumber)
+				nGroupOf3 = HundThous(LaneNumber)
 				' GROUPCONVERT takes the group ByVal, so the copy back below leaves the value
 				' unchanged.
-				GROUPCONVERT(LengthOfLine, sHold1, sNotUsed)
-				HundThous(LaneNumber) = sNotUsed
+				GROUPCONVERT(LengthOfLine, sHold1, nGroupOf3)
+				HundThous(LaneNumber) = nGroupOf3
 				CheckString = CheckString & sHold1 & GroupsOfThree(LaneNumber)
 NextLane: 
 			Next 
@@ -1030,7 +1030,7 @@ ContinueOnOutput:
 		' This function determines the ISBN-10 check digit from the first nine digits
 		' of a nine- or ten-character number string. Other lengths return "".
 		Dim iSum, iTemp As Long
-		Dim dIndex As Double
+		Dim dWeightedDigit As Double
 		Dim nIndex, Z, nLocal As Short
 		ISBNCheckDigit = ""
 		nLocal = Len(sISBN)
@@ -1039,8 +1039,8 @@ ContinueOnOutput:
 		iTemp = 11
 		For nIndex = 1 To 9
 			iTemp = iTemp - 1
-			dIndex = iTemp * Val(Mid(sISBN, nIndex, 1))
-			iSum = iSum + dIndex
+			dWeightedDigit = iTemp * Val(Mid(sISBN, nIndex, 1))
+			iSum = iSum + dWeightedDigit
 		Next nIndex
 		iTemp = 11 - iSum Mod 11
 		If iTemp = 10 Then
@@ -1070,8 +1070,8 @@ ContinueOnOutput:
 		lLocal = InStr(sHold, "/")
 		Dim HoldString As String
 		HoldString = Mid(sHold, 1, lLocal - 1)
-		If Len(Holdstring) = 1 Then
-			HoldString = "0" & Holdstring
+		If Len(HoldString) = 1 Then
+			HoldString = "0" & HoldString
 		End If
 		DateMMDDYY = DateMMDDYY & HoldString
 		sHold = Mid(sHold, lLocal + 1, Len(sHold) - lLocal)
