@@ -54,10 +54,8 @@ Namespace Catapult
         End Property
 
         Private Function GetSysRoot() As String
-            Dim temp As String
             Dim nLast As Short
 
-            temp = System.Environment.SystemDirectory
             nLast = InStr(System.Environment.SystemDirectory, "\") + 1
             nLast = InStr(nLast, System.Environment.SystemDirectory, "\")
             GetSysRoot = Mid(System.Environment.SystemDirectory, 1, nLast - 1)
@@ -163,7 +161,6 @@ Namespace Catapult
 
         Public Function FormatSpaceFriendly(ByVal lValue As Long) As String
 
-            Dim Flv As String = ""
             Dim sTemp As String = ""
             Dim nFullLen As Short
 
@@ -171,26 +168,21 @@ Namespace Catapult
             sTemp = lValue.ToString
 
             If Len(sTemp) <= 3 Then
-                Flv = sTemp & " bytes"
-                Return Flv
+                Return sTemp & " bytes"
             End If
 
             If Len(sTemp) <= 6 Then
-                Flv = Mid(sTemp, 1, nFullLen - 3) & " KB"
-                Return Flv
+                Return Mid(sTemp, 1, nFullLen - 3) & " KB"
             End If
 
             If Len(sTemp) <= 9 Then
-                Flv = Mid(sTemp, 1, nFullLen - 6) & " MB"
-                Return Flv
+                Return Mid(sTemp, 1, nFullLen - 6) & " MB"
             End If
 
             If Len(sTemp) <= 12 Then
-                Flv = Mid(sTemp, 1, nFullLen - 9) & " GB"
-                Return Flv
+                Return Mid(sTemp, 1, nFullLen - 9) & " GB"
             Else
-                Flv = Mid(sTemp, 1, nFullLen - 12) & " TB"
-                Return Flv
+                Return Mid(sTemp, 1, nFullLen - 12) & " TB"
             End If
 
         End Function
@@ -238,19 +230,19 @@ Namespace Catapult
             Get
 
                 Select Case nDriveType
-                    Case 0
+                    Case DriveType.Unknown
                         Return "Unknown"
-                    Case 1
+                    Case DriveType.NoRootDirectory
                         Return "No volume mounted???"
-                    Case 2
+                    Case DriveType.Removable
                         Return "Removable Drive"
-                    Case 3
+                    Case DriveType.Fixed
                         Return "Fixed Drive"
-                    Case 4
+                    Case DriveType.Network
                         Return "Network Drive"
-                    Case 5
+                    Case DriveType.CDRom
                         Return "CD/DVD Drive"
-                    Case 6
+                    Case DriveType.Ram
                         Return "Ramdisk"
                     Case Else
                         Return "Unknown"
