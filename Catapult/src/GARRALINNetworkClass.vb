@@ -33,7 +33,6 @@ Namespace Catapult
             Dim adapter As NetworkInterface
             Dim byGateway As Short
             Dim NICGateways As GatewayIPAddressInformation
-            Dim sStuff As String
             Dim p As IPAddress
 
 
@@ -61,7 +60,6 @@ Namespace Catapult
 
                 For Each NICGateways In adapter.GetIPProperties.GatewayAddresses
                     byGateway = byGateway + 1
-                    sStuff = NICGateways.Address.ToString
                     sNICS(nNICcounter, byGateway) = NICGateways.Address.ToString
                 Next
 
