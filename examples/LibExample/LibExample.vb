@@ -1,5 +1,5 @@
 ''' <summary>
-''' Calls each job of the libraries 002, 003 and 004 and of the App's IHSsecurityClass,
+''' Calls each job of the libraries Class_ZenmeVex, Class_GARRALIN001 and SN_Check2008 and of the App's IHSsecurityClass,
 ''' GARRALINEnvironmentClass and GARRALINNetworkClass, and prints what they give.
 ''' Usage: LibExample.exe [amount] [MM/DD/YYYY] [host to ping]
 ''' (defaults: -1234.5, today, 127.0.0.1). CheckSN runs the trial of a plug-in named "LibExample"
@@ -29,7 +29,7 @@ Module LibExample
         Dim GARRALIN001 As New Class_GARRALIN001.Class_GARRALIN001
         Dim oText As Object
 
-        Console.WriteLine("== 003 Class_GARRALIN001")
+        Console.WriteLine("== Class_GARRALIN001")
         Show("NumberCheck(""12345"" / 12.5D / -7L)", GARRALIN001.NumberCheck("12345") & " " & GARRALIN001.NumberCheck(12.5D) & " " & GARRALIN001.NumberCheck(-7L))
         Show("NumberCheckD/DM/M(amount)", GARRALIN001.NumberCheckD(sAmount) & " " & GARRALIN001.NumberCheckDM(sAmount) & " " & GARRALIN001.NumberCheckM(sAmount))
         oText = "123456789"
@@ -73,7 +73,7 @@ Module LibExample
         GARRALIN001.AddZeroChange(sText)
         Show("AddZeroChange(""5.1"")", sText)
 
-        Console.WriteLine("== 002 Class_IHSencodeDecode and IHSsecurityClass")
+        Console.WriteLine("== Class_IHSencodeDecode and IHSsecurityClass")
         Dim fED As New Class_ZenmeVex.Class_IHSencodeDecode
         sText = fED.EncodeString("Plug-In 2008")
         Show("EncodeString(""Plug-In 2008"")", sText)
@@ -101,7 +101,7 @@ Module LibExample
         Show("GetLocalMACAddress (WMI stand-in)", net.GetLocalMACAddress())
         Show("GetFirstIP / GetNumberOfIPs", net.GetFirstIP & " / " & net.GetNumberOfIPs)
 
-        Console.WriteLine("== 004 SNCheck2008")
+        Console.WriteLine("== SNCheck2008")
         Dim SN As New SNCheck2008
         SN.SetP3 = "LibExample"
         SN.SetFriendlyName = "LibExample"
