@@ -8,8 +8,8 @@ Namespace Catapult
 ''' </summary>
 Public Class PictureWork
 
-    Private NearWidth As Integer
-    Private NearHeight As Integer
+    Private nPicWidth As Integer
+    Private nPicHeight As Integer
     Private nUseFormat As Short
 
     ''' <summary>
@@ -18,8 +18,6 @@ Public Class PictureWork
     ''' </summary>
     Public Sub RotateImage(ByVal sInputFile As String, ByVal Degrees As Integer, ByRef soutput As String)
         Dim bmp As New Bitmap(Replace(sInputFile, "\", "/"))
-        Dim width As Integer = bmp.Width
-        Dim height As Integer = bmp.Height
         Select Case Degrees
             Case 90
                 bmp.RotateFlip(RotateFlipType.Rotate90FlipNone)
@@ -134,25 +132,25 @@ Public Class PictureWork
     Public Sub FormPictureSize(ByVal sinputfile As String)
         Dim bitmap As Bitmap = New Bitmap(Replace(sinputfile, "\", "/"))
 
-        NearWidth = bitmap.Width
-        NearHeight = bitmap.Height
+        nPicWidth = bitmap.Width
+        nPicHeight = bitmap.Height
         bitmap.Dispose()
     End Sub
 
     ReadOnly Property GetPictureWidth() As Integer
         Get
-            Return NearWidth
+            Return nPicWidth
         End Get
     End Property
 
     ReadOnly Property GetPictureHeight() As Integer
         Get
-            Return NearHeight
+            Return nPicHeight
         End Get
     End Property
 
     Public Function BuildPicName(ByVal sinputfile As String, ByVal NewWidth As Integer, ByVal NewHeight As Integer) As String
-        Dim nspot As Short = 1, ntmp As Short = 0, sorg As String, sext As String, sout As String
+        Dim nspot As Short = 1, ntmp As Short = 0, sorg As String, sext As String
 
         ' Leaves ntmp one past the last dot, or 0 when there is none.
         Do
@@ -175,9 +173,7 @@ Public Class PictureWork
             Return "resized_" & sinputfile
         End If
 
-        sout = sorg & "_" & NewWidth.ToString & "x" & NewHeight.ToString & sext
-
-        Return sout
+        Return sorg & "_" & NewWidth.ToString & "x" & NewHeight.ToString & sext
 
     End Function
 
