@@ -162,7 +162,7 @@ Namespace Catapult
                     wmStartY = MinBorder
                     Exit Select
                 Case WatermarkLocation.TopRight
-                    wmStartX = CInt(originalClone.Width) - WatermarkImage.Width
+                    wmStartX = originalClone.Width - WatermarkImage.Width
                     wmStartX = Math.Max(wmStartX, 0)
                     wmStartY = MinBorder
                     Exit Select
@@ -181,7 +181,7 @@ Namespace Catapult
 
                     Exit Select
                 Case WatermarkLocation.MiddleRight
-                    wmStartX = CInt(originalClone.Width) - WatermarkImage.Width
+                    wmStartX = originalClone.Width - WatermarkImage.Width
                     wmStartX = Math.Max(wmStartX, 0)
                     wmStartY = CInt(originalClone.Height / 2 - WatermarkImage.Height / 2)
                     wmStartY = Math.Max(wmStartY, 0)
@@ -189,22 +189,22 @@ Namespace Catapult
                     Exit Select
                 Case WatermarkLocation.BottomLeft
                     wmStartX = MinBorder
-                    wmStartY = CInt(originalClone.Height) - WatermarkImage.Height
+                    wmStartY = originalClone.Height - WatermarkImage.Height
                     wmStartY = Math.Max(wmStartY, 0)
 
                     Exit Select
                 Case WatermarkLocation.BottomCenter
                     wmStartX = CInt(originalClone.Width / 2 - WatermarkImage.Width / 2)
                     wmStartX = Math.Max(wmStartX, 0)
-                    wmStartY = CInt(originalClone.Height) - WatermarkImage.Height
+                    wmStartY = originalClone.Height - WatermarkImage.Height
                     wmStartY = Math.Max(wmStartY, 0)
 
 
                     Exit Select
                 Case WatermarkLocation.BottomRight
-                    wmStartX = CInt(originalClone.Width) - WatermarkImage.Width - MinBorder
+                    wmStartX = originalClone.Width - WatermarkImage.Width - MinBorder
                     wmStartX = Math.Max(wmStartX, 0)
-                    wmStartY = CInt(originalClone.Height) - WatermarkImage.Height - MinBorder
+                    wmStartY = originalClone.Height - WatermarkImage.Height - MinBorder
                     wmStartY = Math.Max(wmStartY, 0)
 
 
@@ -240,7 +240,6 @@ Namespace Catapult
 
                         originalClone.SetPixel(x, y, currentColor)
                     Else
-                        Dim bestNumber As Short = 0
                         'do nothing else
                     End If
                 Next
