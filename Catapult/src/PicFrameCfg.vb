@@ -14,7 +14,7 @@ Public Class PicFrameCfg
     ''' Last file or folder picked. It seeds whichever browse dialog opens next, so a file path can
     ''' seed the folder dialog and a folder the file dialog.
     ''' </summary>
-    Dim sQuadFolder As String
+    Dim sLastPath As String
     Public Sub Initialize()
 
         ' This size cuts off the lower part of the designer layout, where GroupBox4 sits.
@@ -499,15 +499,13 @@ Public Class PicFrameCfg
             OurColor = value
             ' Shows the colour's name in the box. A named colour gives its name, for example
             ' "Red". A colour built from ARGB values gives a hex string instead.
-            ComboBox1.Text = OurColor.Name.ToString
+            ComboBox1.Text = OurColor.Name
             ' Color.Empty has the name "0", so an unset colour shows as a blank box.
             If ComboBox1.Text = "0" Then ComboBox1.Text = ""
         End Set
     End Property
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
-        Dim nColorIndex As Integer
-        nColorIndex = ComboBox1.SelectedIndex
-        OurColor = ColorPick(nColorIndex)
+        OurColor = ColorPick(ComboBox1.SelectedIndex)
         ' Painting the group box previews the pick.
         GroupBox1.BackColor = OurColor
     End Sub
@@ -598,11 +596,11 @@ Public Class PicFrameCfg
             ' on a single picture just make it look nicer for then selector.
             Try
                 OpenFileDialog1.Title = "Picture file to use"
-                OpenFileDialog1.FileName = sQuadFolder
+                OpenFileDialog1.FileName = sLastPath
                 OpenFileDialog1.Filter = "image files|*.jpg;*.jpeg;*.gif;*.bmp;*.png;*.wmf|all files|*.*"
                 OpenFileDialog1.CheckFileExists = True
                 OpenFileDialog1.ShowDialog()
-                sQuadFolder = OpenFileDialog1.FileName
+                sLastPath = OpenFileDialog1.FileName
                 TextBox1.Text = OpenFileDialog1.FileName
 
             Catch ex As Exception
@@ -612,10 +610,10 @@ Public Class PicFrameCfg
         Else
             Try
                 FolderBrowserDialog1.Description = "Your pictures folder"       ' name to put on the browse screen.
-                FolderBrowserDialog1.SelectedPath = sQuadFolder
+                FolderBrowserDialog1.SelectedPath = sLastPath
                 FolderBrowserDialog1.ShowNewFolderButton = False
                 FolderBrowserDialog1.ShowDialog()
-                sQuadFolder = FolderBrowserDialog1.SelectedPath
+                sLastPath = FolderBrowserDialog1.SelectedPath
                 TextBox1.Text = FolderBrowserDialog1.SelectedPath
             Catch
                 Cursor = curCursor
