@@ -288,7 +288,7 @@ Public Class SimpleFTP
         cls_bCloseAfterXFer = False
         cls_bCloseInternet = True
         cls_sProxyName = Nothing
-        cls_lInternetOptions = 0
+        cls_lInternetOptions = ProxyOptions.PRECONFIG
     End Sub
     ''' <summary>
     ''' Defaults are: local files may be replaced, no close after each transfer, the session closes
