@@ -246,10 +246,10 @@ Public Class IMGinsert
             ' Turns each backslash into a forward slash, one per pass, until none are left. For
             ' example "c:\web\cat.jpg" becomes "c:/web/cat.jpg".
             Do
-                Dim sFloodGates As Short
-                sFloodGates = InStr(sHTMLImgTag, "\")
-                If sFloodGates > 0 Then
-                    Mid(sHTMLImgTag, sFloodGates, 1) = "/"
+                Dim nSlashAt As Short
+                nSlashAt = InStr(sHTMLImgTag, "\")
+                If nSlashAt > 0 Then
+                    Mid(sHTMLImgTag, nSlashAt, 1) = "/"
                 Else
                     Exit Do
                 End If
@@ -304,10 +304,10 @@ Public Class IMGinsert
             sHTMLImgTag &= TextBox4.Text & """"
 
             Do
-                Dim sFloodGates As Short
-                sFloodGates = InStr(sHTMLImgTag, "\")
-                If sFloodGates > 0 Then
-                    Mid(sHTMLImgTag, sFloodGates, 1) = "/"
+                Dim nSlashAt As Short
+                nSlashAt = InStr(sHTMLImgTag, "\")
+                If nSlashAt > 0 Then
+                    Mid(sHTMLImgTag, nSlashAt, 1) = "/"
                 Else
                     Exit Do
                 End If
@@ -457,9 +457,9 @@ Public Class IMGinsert
 
         ' Make sure the output file path has a trailing \ if a value has been given
         If Len(TextBox7.Text) > 0 Then
-            Dim sFloodGates As String
-            sFloodGates = Mid(TextBox7.Text, Len(TextBox7.Text), 1)
-            If sFloodGates <> "\" Then
+            Dim sLastChar As String
+            sLastChar = Mid(TextBox7.Text, Len(TextBox7.Text), 1)
+            If sLastChar <> "\" Then
                 TextBox7.Text &= "\"
             End If
         End If
@@ -542,15 +542,15 @@ Public Class IMGinsert
         ' output: parsed-out path is returned to this function then for return
         '         to the calling source
         '-----------------------------------------------
-        Dim nIOQ, nLastFound As Short
+        Dim nSlashAt, nLastFound As Short
 
         nLastFound = 1
         Do
-            nIOQ = InStr(nLastFound, sQIn, "\")
-            If nIOQ <= 0 Then
+            nSlashAt = InStr(nLastFound, sQIn, "\")
+            If nSlashAt <= 0 Then
                 Exit Do
             Else
-                nLastFound = nIOQ + 1
+                nLastFound = nSlashAt + 1
             End If
         Loop
 
@@ -688,19 +688,19 @@ FTP_Busted:
         ' output: none
         '---------------------------------------------------------
         Dim sLocalFilePath, sFileName As String
-        Dim nFloodgates, nFileNameAt As Short
+        Dim nSearchAt, nFileNameAt As Short
 
         sLocalFilePath = TextBox4.Text
         MsgBox("Remember, any new/changed .htm files must be uploaded separately--this only uploads the image file shown here.", MsgBoxStyle.Exclamation, Me.Text & " (1758)")
 
         ' Leaves nFileNameAt one past the last backslash. For "c:\web\img\cat.jpg" the last "\" is
         ' at 11, so nFileNameAt is 12.
-        nFloodgates = 1 : nFileNameAt = 1
+        nSearchAt = 1 : nFileNameAt = 1
         Do
-            nFloodgates = InStr(nFloodgates, sLocalFilePath, "\")
-            If nFloodgates > 0 Then
-                nFloodgates += 1
-                nFileNameAt = nFloodgates
+            nSearchAt = InStr(nSearchAt, sLocalFilePath, "\")
+            If nSearchAt > 0 Then
+                nSearchAt += 1
+                nFileNameAt = nSearchAt
             Else
                 Exit Do
             End If
@@ -750,27 +750,27 @@ FTP_Busted:
         ' output: none
         '--------------------------------------------
         Dim NewWidth, NewHeight As Integer
-        Dim AQform As New PicResize
+        Dim ResizeForm As New PicResize
         Dim sNewPath As String
         Dim Doit As PictureWork
 
-        AQform.Icon = Icon
-        AQform.Text = Text
-        AQform.Label1.Text = "Custom sizing"
-        AQform.Label3.Visible = True
-        AQform.TextBox1.Visible = True
-        AQform.Label4.Visible = True
-        AQform.TextBox2.Visible = True
-        AQform.ComboBox1.Visible = False
-        AQform.Label2.Visible = False
-        AQform.ShowDialog()
+        ResizeForm.Icon = Icon
+        ResizeForm.Text = Text
+        ResizeForm.Label1.Text = "Custom sizing"
+        ResizeForm.Label3.Visible = True
+        ResizeForm.TextBox1.Visible = True
+        ResizeForm.Label4.Visible = True
+        ResizeForm.TextBox2.Visible = True
+        ResizeForm.ComboBox1.Visible = False
+        ResizeForm.Label2.Visible = False
+        ResizeForm.ShowDialog()
 
         ' Val gives 0 for blank or non-numeric text. Any width or height of 0 or less ends the
         ' action without a message.
-        NewWidth = CInt(Val(AQform.TextBox1.Text))
+        NewWidth = CInt(Val(ResizeForm.TextBox1.Text))
         If NewWidth <= 0 Then Exit Sub
 
-        NewHeight = CInt(Val(AQform.TextBox2.Text))
+        NewHeight = CInt(Val(ResizeForm.TextBox2.Text))
         If NewHeight <= 0 Then Exit Sub
 
         ' do the resizing work
@@ -791,26 +791,26 @@ FTP_Busted:
         ' output: none
         '--------------------------------------------
         Dim NewWidth, NewHeight, ResizePercent As Integer
-        Dim AQform As New PicResize
+        Dim ResizeForm As New PicResize
         Dim sNewPath As String
         Dim Doit As PictureWork
 
         ' go to the form to get the variable data tossed
-        AQform.Icon = Icon
-        AQform.Text = Text
-        AQform.Label1.Text = "Proportional (Percentage) Sizing"
-        AQform.Label3.Visible = False
-        AQform.TextBox1.Visible = False
-        AQform.Label4.Visible = False
-        AQform.TextBox2.Visible = False
-        AQform.ComboBox1.Visible = True
-        AQform.Label2.Visible = True
-        AQform.ShowDialog()
-        NewWidth = CInt(Val(AQform.TextBox1.Text))
+        ResizeForm.Icon = Icon
+        ResizeForm.Text = Text
+        ResizeForm.Label1.Text = "Proportional (Percentage) Sizing"
+        ResizeForm.Label3.Visible = False
+        ResizeForm.TextBox1.Visible = False
+        ResizeForm.Label4.Visible = False
+        ResizeForm.TextBox2.Visible = False
+        ResizeForm.ComboBox1.Visible = True
+        ResizeForm.Label2.Visible = True
+        ResizeForm.ShowDialog()
+        NewWidth = CInt(Val(ResizeForm.TextBox1.Text))
         If NewWidth <= 0 Then Exit Sub
 
         'get percentage value
-        ResizePercent = CInt(Val(AQform.ComboBox1.Text))
+        ResizePercent = CInt(Val(ResizeForm.ComboBox1.Text))
         ' The percentage must be positive. Blank or non-numeric input gives 0.
         If ResizePercent <= 0 Then
             MsgBox("Sorry--try that again, please", MsgBoxStyle.Exclamation, Me.Text & " (358)")
@@ -836,20 +836,20 @@ FTP_Busted:
         ' output: none
         '-------------------------------------------------------
         Dim SelectSize As Integer
-        Dim AQform As New PicResize
+        Dim ResizeForm As New PicResize
 
         'show the form and grab the size info in selectsize
-        AQform.Icon = Icon
-        AQform.Text = Text
-        AQform.Label1.Text = "Proportional Sizing with a set width"
-        AQform.Label3.Visible = True
-        AQform.TextBox1.Visible = True
-        AQform.Label4.Visible = False
-        AQform.TextBox2.Visible = False
-        AQform.ComboBox1.Visible = False
-        AQform.Label2.Visible = False
-        AQform.ShowDialog()
-        SelectSize = CInt(Val(AQform.TextBox1.Text))
+        ResizeForm.Icon = Icon
+        ResizeForm.Text = Text
+        ResizeForm.Label1.Text = "Proportional Sizing with a set width"
+        ResizeForm.Label3.Visible = True
+        ResizeForm.TextBox1.Visible = True
+        ResizeForm.Label4.Visible = False
+        ResizeForm.TextBox2.Visible = False
+        ResizeForm.ComboBox1.Visible = False
+        ResizeForm.Label2.Visible = False
+        ResizeForm.ShowDialog()
+        SelectSize = CInt(Val(ResizeForm.TextBox1.Text))
         If SelectSize <= 0 Then Exit Sub
 
         DoWPResizeHere(SelectSize)
@@ -863,21 +863,21 @@ FTP_Busted:
         ' output: none
         '-------------------------------------------
         Dim SelectSize As Integer
-        Dim AQform As New PicResize
+        Dim ResizeForm As New PicResize
 
 
         'show the form and grab the size info in selectsize
-        AQform.Icon = Icon
-        AQform.Text = Text
-        AQform.Label1.Text = "Proportional Sizing with a set height"
-        AQform.Label3.Visible = False
-        AQform.TextBox1.Visible = False
-        AQform.Label4.Visible = True
-        AQform.TextBox2.Visible = True
-        AQform.ComboBox1.Visible = False
-        AQform.Label2.Visible = False
-        AQform.ShowDialog()
-        SelectSize = CInt(Val(AQform.TextBox2.Text))
+        ResizeForm.Icon = Icon
+        ResizeForm.Text = Text
+        ResizeForm.Label1.Text = "Proportional Sizing with a set height"
+        ResizeForm.Label3.Visible = False
+        ResizeForm.TextBox1.Visible = False
+        ResizeForm.Label4.Visible = True
+        ResizeForm.TextBox2.Visible = True
+        ResizeForm.ComboBox1.Visible = False
+        ResizeForm.Label2.Visible = False
+        ResizeForm.ShowDialog()
+        SelectSize = CInt(Val(ResizeForm.TextBox2.Text))
         If SelectSize <= 0 Then Exit Sub
         DoHPResizeHere(SelectSize)
 
@@ -1624,7 +1624,7 @@ FTP_Busted:
         ' output: none
         '----------------------------------------
         Dim MyCursor As Cursor
-        Dim FilePathNameExt, WaterMarkFilePath, Suffix As String
+        Dim LastChar, WaterMarkFilePath, Suffix As String
         Dim WMark As ImageWatermarkingUtilities
 
         ' A source file, a watermark file, an output folder and a name are all needed. If any is
@@ -1638,8 +1638,8 @@ FTP_Busted:
         MyCursor = Cursor
         Cursor = Cursors.WaitCursor
         ' CHECK FOR FOLDER INCLUSIONS
-        FilePathNameExt = Mid(TextBox7.Text, Len(TextBox7.Text), 1)
-        If FilePathNameExt <> "\" Then
+        LastChar = Mid(TextBox7.Text, Len(TextBox7.Text), 1)
+        If LastChar <> "\" Then
             TextBox7.Text &= "\"
         End If
 
